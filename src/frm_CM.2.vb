@@ -1,0 +1,9 @@
+Imports System.Data.OleDb
+Partial Public Class frm_CM
+    Inherits System.Windows.Forms.Form
+
+#Region " Windows 窗体设计器生成的代码 "
+
+#End Region
+
+End Class
