@@ -34,6 +34,9 @@ Partial Public Class frm_CM
     ' runs.
     If Not System.IO.File.Exists(Application.StartupPath.ToString + "\ICD10_CM.mdb") Then
       MsgBox("找不到 ICD10_CM.mdb 資料庫")
+      ' Under Mono the finalizer of this undisposed form runs during End and crashes on the closed
+      ' display connection.
+      GC.SuppressFinalize(Me)
       End
     End If
 
