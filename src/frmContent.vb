@@ -47,9 +47,9 @@ Public Class frmContent
         Dim LineTab As String = vbCrLf & vbCrLf
         Dim Row = 0
         Dim Tail As String = "  "
-        ' RichTextBox keeps each line break as one character, so the two CRLFs advance selection
-        ' offsets by 2, not 4.
-        Dim LineTabLen As Integer = LineTab.Length / 2
+        ' Mono's RichTextBox keeps each vbCrLf as two characters, so the two CRLFs advance selection
+        ' offsets by 4.
+        Dim LineTabLen As Integer = LineTab.Length
         Dim dt As DataTable
         dt = CM.GetData(codeS)
         Dim ii As Integer

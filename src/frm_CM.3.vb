@@ -7,7 +7,7 @@ Partial Public Class frm_CM
   Private WithEvents rad As System.Windows.Forms.RadioButton
 
   Private Sub frm_CM_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
-    Me.Dispose()
+    ' No Me.Dispose() here: under Mono it raises Disposed again and recurses until the stack overflows.
     End
   End Sub
 

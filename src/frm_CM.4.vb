@@ -320,10 +320,9 @@ Partial Public Class frm_CM
         t1 = ""
         n = 0
         line = "  "
-        ' RichTextBox keeps each line break as one character, so the two vbCrLf pairs in t2 move
-        ' selection offsets by 2, not 4. For example, a 9-character title at offset 0 puts the
-        ' next entry at offset 11.
-        linelen = t2.Length / 2
+        ' Mono's RichTextBox keeps each vbCrLf as two characters, so t2 moves selection offsets by 4.
+        ' For example, a 9-character title at offset 0 puts the next entry at offset 13.
+        linelen = t2.Length
         Dim DS = CM.GetData(Sql)
 
         Dim intCount As Integer = DS.Rows.Count

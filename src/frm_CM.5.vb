@@ -333,10 +333,9 @@ btnQueryClick_Re:
         Dim NewLineChar As String = vbCrLf & vbCrLf
         Dim Indent As Integer = 0
         Dim sIndent As String = "  "
-        ' vbCrLf & vbCrLf is 4 characters, so DecInd is 2. RichTextBox stores each line break as a
-        ' single character, which means each paragraph break takes up 2 positions in the control's
-        ' text.
-        Dim DecInd As Integer = NewLineChar.Length / 2
+        ' vbCrLf & vbCrLf is 4 characters, and Mono's RichTextBox keeps each vbCrLf as two characters,
+        ' so each paragraph break takes up 4 positions in the control's text.
+        Dim DecInd As Integer = NewLineChar.Length
 
         Dim dt As DataTable
         dt = CM.GetData(Sql)

@@ -18,9 +18,9 @@ Partial Public Class frm_CM
 
         txtCode3.Text = icode   '查詢code
         tmpStr2_3 = vbCrLf & vbCrLf  '起手式為兩個空白行
-        ' The separator is two CRLF pairs, four characters as written. RichTextBox keeps each line
-        ' break as one character, so each paragraph advances the Select offsets by 4 / 2 = 2.
-        tmpStrNo2_3 = tmpStr2_3.Length / 2 '段落行數起手式是4個字元，所以要/2
+        ' The separator is two CRLF pairs, four characters as written. Mono's RichTextBox keeps each vbCrLf as two characters,
+        ' so each paragraph advances the Select offsets by 4.
+        tmpStrNo2_3 = tmpStr2_3.Length
         tmpStrStartNo = 0
 
         Rs_c = CM.GetData(Sql)    '執行查詢
@@ -290,7 +290,8 @@ Partial Public Class frm_CM
         txtCode3.Text = icdcode  '查詢code
         tmpStr2_3 = vbCrLf & vbCrLf  '起手式為兩個空白行
         tmpStrStartNo = 0
-        tmpStrNo2_3 = tmpStr2_3.Length / 2 '段落行數起手式是4個字元，所以要/2
+        ' Mono's RichTextBox keeps each vbCrLf as two characters.
+        tmpStrNo2_3 = tmpStr2_3.Length
 
         Rs_Idx = CM.GetData(strSql)    '執行查詢
         Dim rowNum As Integer = Rs_Idx.Rows.Count

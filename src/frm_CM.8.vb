@@ -157,10 +157,9 @@ Partial Public Class frm_CM
         Dim sReturn As String = vbNewLine & vbNewLine
         Dim DescShift1 As String = "  "
         Dim DescShift2 As String = "  "
-        ' QTYShift is half of sReturn's length (4 / 2 = 2). The offsets therefore count each
-        ' vbNewLine as one character, the way a RichTextBox stores line breaks. For example, a
-        ' header "A00 : Cholera" (13 chars) starts at 0 and the next line starts at 15.
-        Dim QTYShift As Integer = CInt(sReturn.Length / 2)
+        ' QTYShift is sReturn's length (4): Mono's RichTextBox keeps each vbCrLf as two characters.
+        ' For example, a header "A00 : Cholera" (13 chars) starts at 0 and the next line starts at 17.
+        Dim QTYShift As Integer = CInt(sReturn.Length)
 
         txtCode4.Text = icode
 

@@ -47,10 +47,9 @@ Partial Public Class frm_CM
 
         strContent = ""
         Dim newline1 As String = vbCrLf & vbCrLf
-        ' newline1 is 4 characters, but a RichTextBox stores each vbCrLf as one character. The
-        ' pair therefore takes 2 places in txtDesc, and every length and offset below is counted
-        ' in those box units.
-        newline = newline1.Length / 2
+        ' newline1 is 4 characters, and Mono's RichTextBox keeps each vbCrLf as two characters. The
+        ' pair therefore takes 4 places in txtDesc, so no length below is shortened for it.
+        newline = 0
         '描述有幾行
         If DT.Rows.Count > 0 Then
             For i = 0 To DT.Rows.Count - 1
@@ -67,7 +66,7 @@ Partial Public Class frm_CM
                 Else
                     m(0) = ""
                     k(0) = "0"
-                    ' "-2" marks an empty slot, and the formatting loop skips any p equal to this
+                    ' "-0" marks an empty slot, and the formatting loop skips any p equal to this
                     ' string. For this reason k and p hold numbers as strings, which are converted
                     ' back to Integer when passed to Select.
                     p(0) = "-" & newline.ToString
@@ -94,9 +93,9 @@ Partial Public Class frm_CM
                             n(j - 5) = ""
                         End If
                         k(j - 5) = DescSpace
-                        ' Subtracting 2 gives the piece's size inside the box. "  Fever" plus two
-                        ' vbCrLf is 11 characters here but 9 in txtDesc (7 text + 2 line breaks).
-                        ' So DescSpace moves on by 9, and the next piece starts right after it.
+                        ' This is the piece's size inside the box. "  Fever" plus two vbCrLf is
+                        ' 11 characters here and in txtDesc (7 text + 4 line-break characters).
+                        ' So DescSpace moves on by 11, and the next piece starts right after it.
                         p(j - 5) = m(j - 5).Length - newline
                         DescSpace += p(j - 5)
                     Else

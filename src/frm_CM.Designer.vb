@@ -234,6 +234,8 @@ Partial Class frm_CM
         '
         'dgvKeyword
         '
+        ' Mono 6.8's DataGridView throws when DataSource is set with AllCells sizing while the new-row placeholder exists.
+        Me.dgvKeyword.AllowUserToAddRows = False
         Me.dgvKeyword.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
@@ -829,6 +831,8 @@ Partial Class frm_CM
         '
         'dgvKeyword2
         '
+        ' Mono 6.8's DataGridView throws when DataSource is set with AllCells sizing while the new-row placeholder exists.
+        Me.dgvKeyword2.AllowUserToAddRows = False
         Me.dgvKeyword2.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
