@@ -456,12 +456,13 @@ Partial Public Class frm_CM
         For iCnt = 0 To sWord.Length - 1
             If iCnt = 0 Then
                 ' Empty words, which come from consecutive spaces, and "*" add no condition. "*"
-                ' alone therefore lists every row with Flag true.
-                If Replace(sWord(iCnt), " ", "").ToString <> "" And Replace(sWord(iCnt), " ", "").ToString <> "*" Then
+                ' alone therefore lists every row with Flag true. Replace gives Nothing for an
+                ' empty word, so its result is compared as it is, not through ToString.
+                If Replace(sWord(iCnt), " ", "") <> "" And Replace(sWord(iCnt), " ", "") <> "*" Then
                     sql_Str &= " and engdesc like '%" & Replace(sWord(iCnt), "'", "''") & "%'"
                 End If
             Else
-                If Replace(sWord(iCnt), " ", "").ToString <> "" And Replace(sWord(iCnt), " ", "").ToString <> "*" Then
+                If Replace(sWord(iCnt), " ", "") <> "" And Replace(sWord(iCnt), " ", "") <> "*" Then
                     sql_Str &= " and engdesc like '%" & Replace(sWord(iCnt), "'", "''") & "%'"
                 End If
             End If
