@@ -159,11 +159,13 @@ INSERT INTO ICD10_eidx (serial, name, icdcode, parentid, level, memo) VALUES
 
 INSERT INTO ICD10_neo_index (name, Parentid, SortID) VALUES
 ('Abdomen, abdominal', 'A', 1),
+('Acoustic nerve', 'A', 2),
 ('Lung', 'L', 2),
 ('Lip', 'L', 1);
 
 INSERT INTO ICD10_neo (pkey, name, parentname, Malignant_Primary, Malignant_Secondary, "Malignant_Ca in situ", Benign, Uncertain_Behavior, Unspecified) VALUES
 (1, 'Abdomen, abdominal', NULL, 'C76.2', 'C79.89', 'D09.8', 'D36.7', 'D48.7', 'D49.89'),
+(6, 'Acoustic nerve', NULL, 'C72.4-', 'C79.49', '-', 'D33.3', 'D43.3', 'D49.7'),
 (2, 'Lip', NULL, 'C00.9', 'C79.89', 'D00.01', 'D10.0', 'D37.01', 'D49.0'),
 (3, 'Lung', NULL, 'C34.9-', 'C78.0-', 'D02.2-', 'D14.3-', 'D38.1', 'D49.1'),
 (4, 'upper lobe', 'Lung', 'C34.1-', 'C78.0-', 'D02.2-', 'D14.3-', 'D38.1', 'D49.1'),

@@ -305,7 +305,8 @@ Partial Public Class frm_CM
                 ' dgvCM2FirstSelect is raised just before selecting row 0's first code cell.
                 ' Column 0 holds the entry name.
                 dgvCM2FirstSelect = True
-                dgvCM2.Rows(0).Cells(1).Selected = True
+                ' Mono raises no SelectionChanged when a cell's Selected is set, so the cell is made current.
+                dgvCM2.CurrentCell = dgvCM2.Rows(0).Cells(1)
             End If
         End If
     End Sub
@@ -378,7 +379,8 @@ Partial Public Class frm_CM
             dgvCM4First = False
             If filtered.Rows.Count > 0 Then
                 dgvCM4FirstSelect = True
-                dgvCM4.Rows(0).Cells(1).Selected = True
+                ' Mono raises no SelectionChanged when a cell's Selected is set, so the cell is made current.
+                dgvCM4.CurrentCell = dgvCM4.Rows(0).Cells(1)
             End If
         End If
     End Sub
