@@ -19,6 +19,10 @@ Partial Public Class frm_CM
         If Button2.Enabled = True Then
           Button2_Click(0, EventArgs.Empty)
         End If
+      Case Keys.F1
+        frmImage.ShowDialog()
+      Case Keys.F2
+        Selfrom.Show()
     End Select
   End Sub
 

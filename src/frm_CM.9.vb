@@ -682,9 +682,9 @@ Partial Public Class frm_CM
         i = e.RowIndex
         j = e.ColumnIndex
         ' Row index -1 is the header row. Only clicks on the content column open the detail
-        ' window.
+        ' window, for the code in column 0 of the clicked row.
         If i > -1 And j = 1 Then
-            strcode = FixCode(DataGridView2.SelectedCells(0).Value.ToString)
+            strcode = FixCode(DataGridView2.Rows(i).Cells(0).Value.ToString)
             ' An empty result from FixCode opens no window.
             If Not strcode = "" Then
 

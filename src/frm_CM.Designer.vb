@@ -1000,6 +1000,8 @@ Partial Class frm_CM
         '
         'DataGridView2
         '
+        ' Mono 6.8's DataGridView drops the last bound row while the new-row placeholder exists.
+        Me.DataGridView2.AllowUserToAddRows = False
         Me.DataGridView2.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)

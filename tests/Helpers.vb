@@ -16,20 +16,24 @@ Public Module Helpers
 
     ''' <summary>
     ''' Runs action; each modal window that it opens is read by read (a message box gives its text)
-    ''' and closed. Returns what was read, in order.
+    ''' and closed. Returns what was read, in order of closing.
     ''' </summary>
     Public Function Dialogs(ByVal action As Action, Optional ByVal read As Func(Of Form, String) = Nothing) As List(Of String)
         Dim seen As New List(Of String)
         Dim timer As New Timer With {.Interval = 100}
         AddHandler timer.Tick,
             Sub()
-                For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                    If f.Modal AndAlso f.Visible Then
+                Dim f = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(o) o.Modal AndAlso o.Visible)
+                If f Is Nothing Then Return
+                ' Read outside the tick, so that a window opened by what read does is handled too.
+                timer.Stop()
+                f.BeginInvoke(New MethodInvoker(
+                    Sub()
+                        timer.Start()
                         Dim field = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                         seen.Add(If(field IsNot Nothing, CStr(field.GetValue(f)), read(f)))
-                        f.Close()
-                    End If
-                Next
+                        If Not f.IsDisposed Then f.Close()
+                    End Sub))
             End Sub
         timer.Start()
         Try
@@ -40,15 +44,19 @@ Public Module Helpers
         Return seen
     End Function
 
+    ''' <summary>Raises an event of a control as the user's mouse or keyboard does, e.g. "OnClick".</summary>
+    Public Sub Raise(ByVal control As Control, ByVal method As String, ByVal args As EventArgs)
+        control.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, {args})
+    End Sub
+
     ''' <summary>A user's click on a grid cell.</summary>
     Public Sub ClickCell(ByVal grid As DataGridView, ByVal row As Integer, ByVal column As Integer)
         grid.CurrentCell = grid.Rows(row).Cells(column)
-        GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.NonPublic Or BindingFlags.Instance) _
-            .Invoke(grid, {New DataGridViewCellEventArgs(column, row)})
+        Raise(grid, "OnCellClick", New DataGridViewCellEventArgs(column, row))
     End Sub
 
     Public Function Column(ByVal grid As DataGridView, ByVal index As Integer) As List(Of String)
-        Return grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(index).Value)).ToList()
+        Return grid.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(index).Value)).ToList()
     End Function
 
     ''' <summary>The code and description that a frmContent shows.</summary>

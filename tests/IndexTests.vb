@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 Public Class IndexTests
 
     Private Shared Function Texts(ByVal nodes As TreeNodeCollection) As List(Of String)
@@ -135,8 +133,7 @@ Public Class IndexTests
         form.trvIndex1.Nodes("H").Expand()
         form.trvIndex1.SelectedNode = form.trvIndex1.Nodes("H").Nodes(0)
         form.txtDesc1.Select(0, 5)
-        GetType(Control).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance) _
-            .Invoke(form.txtDesc1, {New MouseEventArgs(MouseButtons.Right, 1, 2, 2, 0)})
+        Raise(form.txtDesc1, "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, 2, 2, 0))
         Assert.Equal("R73.9", Clipboard.GetText())
     End Sub
 
