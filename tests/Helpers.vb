@@ -59,6 +59,10 @@ Public Module Helpers
         Return grid.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(index).Value)).ToList()
     End Function
 
+    Public Function Texts(ByVal nodes As TreeNodeCollection) As List(Of String)
+        Return nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToList()
+    End Function
+
     ''' <summary>The code and description that a frmContent shows.</summary>
     Public Function Content(ByVal f As Form) As String
         Dim dlg = DirectCast(f, frmContent)

@@ -1,9 +1,5 @@
 Public Class IndexTests
 
-    Private Shared Function Texts(ByVal nodes As TreeNodeCollection) As List(Of String)
-        Return nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToList()
-    End Function
-
     Private Shared Function Child(ByVal node As TreeNode, ByVal text As String) As TreeNode
         Return node.Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = text)
     End Function

@@ -1,9 +1,5 @@
 Public Class TableTests
 
-    Private Shared Function Texts(ByVal nodes As TreeNodeCollection) As List(Of String)
-        Return nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToList()
-    End Function
-
     Private Shared Function Headers(ByVal grid As DataGridView) As List(Of String)
         Return grid.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.HeaderText).ToList()
     End Function
