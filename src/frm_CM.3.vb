@@ -22,6 +22,8 @@ Partial Public Class frm_CM
       Case Keys.F1
         frmImage.ShowDialog()
       Case Keys.F2
+        ' Not ShowDialog: Selfrom disposes itself before it opens FrmAllSee, and under Mono a
+        ' dialog opened from a disposed modal form does not show.
         Selfrom.Show()
     End Select
   End Sub
