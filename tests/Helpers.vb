@@ -16,7 +16,7 @@ Public Module Helpers
 
     ''' <summary>
     ''' Runs action; each modal window that it opens is read by read (a message box gives its text)
-    ''' and closed. Returns what was read, in order of closing.
+    ''' and closed once it has loaded. Returns what was read, in order of closing.
     ''' </summary>
     Public Function Dialogs(ByVal action As Action, Optional ByVal read As Func(Of Form, String) = Nothing) As List(Of String)
         Dim seen As New List(Of String)
@@ -30,6 +30,9 @@ Public Module Helpers
                 f.BeginInvoke(New MethodInvoker(
                     Sub()
                         timer.Start()
+                        ' A Load that calls Application.DoEvents (frmContent's) can run this before
+                        ' the window has its content: it is read on a later tick.
+                        If Loading() Then Return
                         Dim field = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                         seen.Add(If(field IsNot Nothing, CStr(field.GetValue(f)), read(f)))
                         If Not f.IsDisposed Then f.Close()
@@ -42,6 +45,11 @@ Public Module Helpers
             timer.Stop()
         End Try
         Return seen
+    End Function
+
+    ''' <summary>Whether a form's Load is running further up the stack.</summary>
+    Private Function Loading() As Boolean
+        Return New Diagnostics.StackTrace().GetFrames().Any(Function(s) s.GetMethod().Name = "OnLoad" AndAlso GetType(Form).IsAssignableFrom(s.GetMethod().DeclaringType))
     End Function
 
     ''' <summary>Raises an event of a control as the user's mouse or keyboard does, e.g. "OnClick".</summary>
