@@ -13,5 +13,7 @@ Public Class FrmAllSee
             Case 2
                 DataGridView1.DataSource = CM.GetData("select code,eng_des from ICD10_CM_desc order by code")
         End Select
+        ' Mono 6.8 does not apply AllCells sizing when DataSource is set, so the columns are sized here.
+        DataGridView1.AutoResizeColumns()
     End Sub
 End Class

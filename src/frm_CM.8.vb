@@ -485,6 +485,8 @@ Partial Public Class frm_CM
 
             dgvKeyword.Columns(0).HeaderText = "CM碼"
             dgvKeyword.Columns(1).HeaderText = "英文說明"
+            ' Mono 6.8 does not apply AllCells sizing when DataSource is set, so the columns are sized here.
+            dgvKeyword.AutoResizeColumns()
 
         Else
             MsgBox("找不到要查詢的資料")
@@ -591,6 +593,8 @@ Partial Public Class frm_CM
             dgvKeyword2.Columns(0).HeaderText = "CM碼"
             Application.DoEvents()
             dgvKeyword2.Columns(1).HeaderText = "英文說明"
+            ' Mono 6.8 does not apply AllCells sizing when DataSource is set, so the columns are sized here.
+            dgvKeyword2.AutoResizeColumns()
             Application.DoEvents()
             ' Radio buttons are built only for a category search, not for the "*" listing.
             If txtKeyword2.Text.Trim <> "*" Then

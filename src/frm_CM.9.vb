@@ -306,6 +306,8 @@ Partial Public Class frm_CM
             dgvKeyword2.Columns(0).HeaderText = "CM碼"
             System.Windows.Forms.Application.DoEvents()
             dgvKeyword2.Columns(1).HeaderText = "英文說明"
+            ' Mono 6.8 does not apply AllCells sizing when DataSource is set, so the columns are sized here.
+            dgvKeyword2.AutoResizeColumns()
             System.Windows.Forms.Application.DoEvents()
 
         Else

@@ -62,15 +62,19 @@ Public Class CommonTests
                           Raise(form, "OnKeyDown", New KeyEventArgs(Keys.F2))
                           Return Application.OpenForms.OfType(Of Selfrom).Single()
                       End Function
-        Dim list = Function(f As Form) String.Join(",", Column(DirectCast(f, FrmAllSee).DataGridView1, 0))
+        ' The list's codes, and whether its columns fit their text.
+        Dim list = Function(f As Form) String.Join(",", Column(DirectCast(f, FrmAllSee).DataGridView1, 0)) & "," & Fits(DirectCast(f, FrmAllSee).DataGridView1)
 
         Dim sel = pressF2()
         sel.Rab1.Checked = True
-        Assert.Equal({"E11.65,E11.9,I10,I10,J06.9,J45.909"}, Dialogs(AddressOf sel.Button1.PerformClick, list))
+        Assert.Equal({"E11.65,E11.9,I10,I10,J06.9,J45.909,True"}, Dialogs(AddressOf sel.Button1.PerformClick, list))
         Assert.True(sel.IsDisposed)
         sel = pressF2()
         sel.Rab2.Checked = True
-        Assert.Equal({"I10,I21.4,J18.9,J45.901,K35.80,K80.20"}, Dialogs(AddressOf sel.Button1.PerformClick, list))
+        Assert.Equal({"I10,I21.4,J18.9,J45.901,K35.80,K80.20,True"}, Dialogs(AddressOf sel.Button1.PerformClick, list))
+        sel = pressF2()
+        sel.Rab1.Checked = True
+        Assert.Equal({"E11.65,E11.9,I10,I10,J06.9,J45.909,True"}, Dialogs(AddressOf sel.Button1.PerformClick, list))
         sel = pressF2()
         Assert.Empty(Dialogs(AddressOf sel.Button2.PerformClick, list))
         Assert.True(sel.IsDisposed)

@@ -67,6 +67,11 @@ Public Module Helpers
         Return grid.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(index).Value)).ToList()
     End Function
 
+    ''' <summary>Whether every column of a grid is as wide as its longest cell text.</summary>
+    Public Function Fits(ByVal grid As DataGridView) As Boolean
+        Return grid.Rows.Cast(Of DataGridViewRow).All(Function(r) r.Cells.Cast(Of DataGridViewCell).All(Function(c) c.OwningColumn.Width >= c.PreferredSize.Width))
+    End Function
+
     Public Function Texts(ByVal nodes As TreeNodeCollection) As List(Of String)
         Return nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToList()
     End Function

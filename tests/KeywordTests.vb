@@ -8,6 +8,7 @@ Public Class KeywordTests
         Assert.Equal({"E11.00", "E11.01"}, Column(form.dgvKeyword, 0))
         Assert.Equal("CM碼", form.dgvKeyword.Columns(0).HeaderText)
         Assert.Equal("英文說明", form.dgvKeyword.Columns(1).HeaderText)
+        Assert.True(Fits(form.dgvKeyword))
 
         Dim opened = Dialogs(Sub() ClickCell(form.dgvKeyword, 1, 0), AddressOf Content)
         Assert.Single(opened)
@@ -42,11 +43,13 @@ Public Class KeywordTests
         form.btnKeyword2.PerformClick()
         Assert.Equal({"E11.00", "E11.01", "E11.641", "E11.649", "E11.65", "E11.69", "E11.9"}, Column(form.dgvKeyword2, 0))
         Assert.Equal("英文說明", form.dgvKeyword2.Columns(1).HeaderText)
+        Assert.True(Fits(form.dgvKeyword2))
         Dim radios = form.TabPage6.Controls.OfType(Of RadioButton).Select(Function(r) r.Text).ToList()
         Assert.Equal({"E11.0", "E11.6", "E11.9"}, radios)
 
         form.TabPage6.Controls.OfType(Of RadioButton).Single(Function(r) r.Text = "E11.6").PerformClick()
         Assert.Equal({"E11.641", "E11.649", "E11.65", "E11.69"}, Column(form.dgvKeyword2, 0))
+        Assert.True(Fits(form.dgvKeyword2))
 
         Dim opened = Dialogs(Sub() ClickCell(form.dgvKeyword2, 2, 0), AddressOf Content)
         Assert.StartsWith("E11.65" & vbLf & "E11.65 : ", opened.Single())
