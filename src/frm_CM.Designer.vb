@@ -6,6 +6,8 @@ Partial Class frm_CM
     '請不要使用程式碼編輯器進行修改。
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        ' The buttons with a 12 pt 標楷體 caption are 29 px high: Mono draws no caption on a button
+        ' lower than the caption's line height plus 8 px.
         Me.Panel1 = New System.Windows.Forms.Panel
         Me.TabPage3 = New System.Windows.Forms.TabPage
         Me.txtQuery2Auto = New System.Windows.Forms.TextBox
@@ -213,7 +215,7 @@ Partial Class frm_CM
         Me.Button5.Font = New System.Drawing.Font("標楷體", 12.0!)
         Me.Button5.Location = New System.Drawing.Point(277, 35)
         Me.Button5.Name = "Button5"
-        Me.Button5.Size = New System.Drawing.Size(49, 27)
+        Me.Button5.Size = New System.Drawing.Size(49, 29)
         Me.Button5.TabIndex = 40
         Me.Button5.Text = "清除"
         Me.Button5.UseVisualStyleBackColor = True
@@ -272,7 +274,7 @@ Partial Class frm_CM
         '
         Me.Button7.Location = New System.Drawing.Point(714, 15)
         Me.Button7.Name = "Button7"
-        Me.Button7.Size = New System.Drawing.Size(75, 27)
+        Me.Button7.Size = New System.Drawing.Size(75, 29)
         Me.Button7.TabIndex = 30
         Me.Button7.Text = "清除"
         Me.Button7.UseVisualStyleBackColor = True
@@ -282,7 +284,7 @@ Partial Class frm_CM
         Me.btnKeyword.Font = New System.Drawing.Font("標楷體", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(136, Byte))
         Me.btnKeyword.Location = New System.Drawing.Point(633, 15)
         Me.btnKeyword.Name = "btnKeyword"
-        Me.btnKeyword.Size = New System.Drawing.Size(75, 27)
+        Me.btnKeyword.Size = New System.Drawing.Size(75, 29)
         Me.btnKeyword.TabIndex = 29
         Me.btnKeyword.Text = "搜尋"
         Me.btnKeyword.UseVisualStyleBackColor = True
@@ -312,7 +314,7 @@ Partial Class frm_CM
         Me.btnQuery3.Font = New System.Drawing.Font("標楷體", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(136, Byte))
         Me.btnQuery3.Location = New System.Drawing.Point(385, 42)
         Me.btnQuery3.Name = "btnQuery3"
-        Me.btnQuery3.Size = New System.Drawing.Size(75, 28)
+        Me.btnQuery3.Size = New System.Drawing.Size(75, 29)
         Me.btnQuery3.TabIndex = 27
         Me.btnQuery3.Text = "搜尋"
         Me.btnQuery3.UseVisualStyleBackColor = True
@@ -778,7 +780,7 @@ Partial Class frm_CM
         Me.btnKeyword2.Font = New System.Drawing.Font("標楷體", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(136, Byte))
         Me.btnKeyword2.Location = New System.Drawing.Point(249, 15)
         Me.btnKeyword2.Name = "btnKeyword2"
-        Me.btnKeyword2.Size = New System.Drawing.Size(75, 27)
+        Me.btnKeyword2.Size = New System.Drawing.Size(75, 29)
         Me.btnKeyword2.TabIndex = 3
         Me.btnKeyword2.Text = "搜尋"
         Me.btnKeyword2.UseVisualStyleBackColor = True
@@ -860,7 +862,7 @@ Partial Class frm_CM
         '
         Me.Button8.Location = New System.Drawing.Point(331, 16)
         Me.Button8.Name = "Button8"
-        Me.Button8.Size = New System.Drawing.Size(75, 27)
+        Me.Button8.Size = New System.Drawing.Size(75, 29)
         Me.Button8.TabIndex = 34
         Me.Button8.Text = "清除"
         Me.Button8.UseVisualStyleBackColor = True
@@ -903,7 +905,7 @@ Partial Class frm_CM
         '
         Me.Button2.Location = New System.Drawing.Point(903, 94)
         Me.Button2.Name = "Button2"
-        Me.Button2.Size = New System.Drawing.Size(90, 23)
+        Me.Button2.Size = New System.Drawing.Size(90, 29)
         Me.Button2.TabIndex = 3
         Me.Button2.Text = "搜尋(&F5)"
         Me.Button2.UseVisualStyleBackColor = True
@@ -1157,7 +1159,7 @@ Partial Class frm_CM
         Me.btnQuery2.Font = New System.Drawing.Font("標楷體", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(136, Byte))
         Me.btnQuery2.Location = New System.Drawing.Point(224, 34)
         Me.btnQuery2.Name = "btnQuery2"
-        Me.btnQuery2.Size = New System.Drawing.Size(49, 28)
+        Me.btnQuery2.Size = New System.Drawing.Size(49, 29)
         Me.btnQuery2.TabIndex = 27
         Me.btnQuery2.Text = "搜尋"
         Me.btnQuery2.UseVisualStyleBackColor = True
@@ -1187,7 +1189,7 @@ Partial Class frm_CM
         Me.btnQuery4.Font = New System.Drawing.Font("標楷體", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(136, Byte))
         Me.btnQuery4.Location = New System.Drawing.Point(223, 35)
         Me.btnQuery4.Name = "btnQuery4"
-        Me.btnQuery4.Size = New System.Drawing.Size(49, 28)
+        Me.btnQuery4.Size = New System.Drawing.Size(49, 29)
         Me.btnQuery4.TabIndex = 27
         Me.btnQuery4.Text = "搜尋"
         Me.btnQuery4.UseVisualStyleBackColor = True
@@ -1500,7 +1502,7 @@ Partial Class frm_CM
         Me.Button6.Font = New System.Drawing.Font("標楷體", 12.0!)
         Me.Button6.Location = New System.Drawing.Point(278, 35)
         Me.Button6.Name = "Button6"
-        Me.Button6.Size = New System.Drawing.Size(49, 28)
+        Me.Button6.Size = New System.Drawing.Size(49, 29)
         Me.Button6.TabIndex = 40
         Me.Button6.Text = "清除"
         Me.Button6.UseVisualStyleBackColor = True
@@ -1552,7 +1554,7 @@ Partial Class frm_CM
         Me.btnQuery1.Font = New System.Drawing.Font("標楷體", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(136, Byte))
         Me.btnQuery1.Location = New System.Drawing.Point(385, 42)
         Me.btnQuery1.Name = "btnQuery1"
-        Me.btnQuery1.Size = New System.Drawing.Size(75, 28)
+        Me.btnQuery1.Size = New System.Drawing.Size(75, 29)
         Me.btnQuery1.TabIndex = 16
         Me.btnQuery1.Text = "搜尋"
         Me.btnQuery1.UseVisualStyleBackColor = True
