@@ -491,7 +491,9 @@ Partial Public Class frm_CM
     ''' table offers more departments than the Rab9 one. Each click rebuilds the list with the
     ''' placeholder first.
     ''' </summary>
-    Private Sub ComboBox1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboBox1.Click
+    Private Sub ComboBox1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboBox1.Click, ComboBox1.Enter
+        ' Also filled on Enter: Mono opens the drop-down before Click is raised, so items added in
+        ' Click alone show only on the next click.
         Dim SQLSelect As String
         Dim myCon As OleDbConnection
         Dim myCom As OleDbCommand
@@ -587,7 +589,9 @@ Partial Public Class frm_CM
         End If
     End Sub
 
-    Private Sub ComboBox2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboBox2.Click
+    Private Sub ComboBox2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboBox2.Click, ComboBox2.Enter
+        ' Also filled on Enter: Mono opens the drop-down before Click is raised, so items added in
+        ' Click alone show only on the next click.
         Dim SQLSelect As String
         Dim myCon As OleDbConnection
         Dim myCom As OleDbCommand
@@ -771,7 +775,9 @@ Partial Public Class frm_CM
         End Select
     End Sub
 
-    Private Sub ComboBox3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboBox3.Click
+    Private Sub ComboBox3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboBox3.Click, ComboBox3.Enter
+        ' Also filled on Enter: Mono opens the drop-down before Click is raised, so items added in
+        ' Click alone show only on the next click.
         Dim SQLSelect As String
         Dim myCon As OleDbConnection
         Dim myCom As OleDbCommand

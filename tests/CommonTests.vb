@@ -1,7 +1,8 @@
 Public Class CommonTests
 
+    ''' <summary>A user's first click on a list: it takes the focus, then opens.</summary>
     Private Shared Sub Choose(ByVal box As ComboBox, ByVal item As String)
-        Raise(box, "OnClick", EventArgs.Empty)
+        Raise(box, "OnEnter", EventArgs.Empty)
         box.SelectedItem = item
     End Sub
 
@@ -13,7 +14,7 @@ Public Class CommonTests
         Choose(form.ComboBox1, "內科")
         Assert.True(form.ComboBox3.Visible)
         Assert.True(form.ComboBox2.Visible)
-        Raise(form.ComboBox3, "OnClick", EventArgs.Empty)
+        Raise(form.ComboBox3, "OnEnter", EventArgs.Empty)
         Assert.Equal({"請選擇", "心臟內科", "新陳代謝科", "胸腔內科"}, form.ComboBox3.Items.Cast(Of String).OrderBy(Function(x) x <> "請選擇"))
         form.ComboBox3.SelectedItem = "新陳代謝科"
         Choose(form.ComboBox2, "250.00")
