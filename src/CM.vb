@@ -115,12 +115,12 @@ Public Class SorterClass
         Dim sComparison As Integer = [String].Compare(DirectCast(b, TreeNode).Text, DirectCast(a, TreeNode).Text)
         sComparison = sComparison * -1
 
-        ' A node whose text is "with" or starts with "with " always sorts ahead of the node it is
-        ' compared with.
-        If DirectCast(a, TreeNode).Text = "with" Then
-            Return -1
-        ElseIf (Left(DirectCast(a, TreeNode).Text, 5) = "with ") Then
-            Return -1
+        ' A node whose text is "with" or starts with "with " sorts ahead of a sibling that is
+        ' neither, whichever argument it is: Mono's sort may pass it as either.
+        Dim aWith As Boolean = DirectCast(a, TreeNode).Text = "with" OrElse Left(DirectCast(a, TreeNode).Text, 5) = "with "
+        Dim bWith As Boolean = DirectCast(b, TreeNode).Text = "with" OrElse Left(DirectCast(b, TreeNode).Text, 5) = "with "
+        If aWith <> bWith Then
+            Return If(aWith, -1, 1)
         ElseIf (DirectCast(a, TreeNode).Level > 0) AndAlso (DirectCast(a, TreeNode).Parent.Text.ToUpper = "WITH WEIGHT OF") Then
             Return [String].Compare(New String(DirectCast(a, TreeNode).ImageKey.ToCharArray()), New String(DirectCast(b, TreeNode).ImageKey.ToCharArray()))
         Else

@@ -80,6 +80,9 @@ Public Class IndexTests
         Assert.Equal({"D", "H"}, Texts(tree.Nodes))
         Dim path = tree.Nodes.Find("12", True).Single().FullPath
         Assert.Equal("D\Diabetes, diabetic (mellitus) (sugar)\type 2\with\hyperglycemia", path)
+        form.txtQuery1.Text = "asthmatic with"
+        form.btnQuery1.PerformClick()
+        Assert.Equal({"with", "mild intermittent"}, Texts(tree.Nodes("A").Nodes(0).Nodes))
 
         form.txtQuery1.Text = ""
         Assert.Equal({"請輸入要尋找的資料!"}, Dialogs(AddressOf form.btnQuery1.PerformClick))
@@ -116,6 +119,9 @@ Public Class IndexTests
         form.txtQuery3.Text = "subsequent fall"
         form.btnQuery3.PerformClick()
         Assert.Equal("W\Walked into stationary object (any)\with\subsequent fall", tree.Nodes.Find("9", True).Single().FullPath)
+        form.txtQuery3.Text = "walked"
+        form.btnQuery3.PerformClick()
+        Assert.Equal({"with", "furniture", "wall"}, Texts(tree.Nodes("W").Nodes(0).Nodes))
         form.txtQuery3.Text = "zebra"
         Assert.Equal({"搜尋不到所輸入資料!"}, Dialogs(AddressOf form.btnQuery3.PerformClick))
 
