@@ -18,7 +18,7 @@ CREATE TABLE ICD10_neo (pkey INTEGER PRIMARY KEY, name TEXT COLLATE NOCASE, pare
   Malignant_Primary TEXT COLLATE NOCASE, Malignant_Secondary TEXT COLLATE NOCASE,
   "Malignant_Ca in situ" TEXT COLLATE NOCASE, Benign TEXT COLLATE NOCASE,
   Uncertain_Behavior TEXT COLLATE NOCASE, Unspecified TEXT COLLATE NOCASE);
-CREATE TABLE ICD10_drug_index (substance TEXT COLLATE NOCASE, Parentid TEXT COLLATE NOCASE, SortID TEXT);
+CREATE TABLE ICD10_drug_index (substance TEXT COLLATE NOCASE, Parentid TEXT COLLATE NOCASE, SortID INTEGER);
 CREATE TABLE ICD10_drug (pkey INTEGER PRIMARY KEY, Substance TEXT COLLATE NOCASE, parentname TEXT COLLATE NOCASE,
   unintentional TEXT COLLATE NOCASE, "self-harm" TEXT COLLATE NOCASE, Assault TEXT COLLATE NOCASE,
   Undetermined TEXT COLLATE NOCASE, effect TEXT COLLATE NOCASE, Underdosing TEXT COLLATE NOCASE);
@@ -114,6 +114,8 @@ INSERT INTO ICD10_desc (code, engdesc, Flag, Includes, Excludes1, Excludes2, oth
 ('W22.03XA', 'Walked into furniture, initial encounter', 1, NULL, NULL, NULL, NULL, NULL, NULL, NULL),
 ('X58', 'Exposure to other specified factors', 0, NULL, NULL, NULL, NULL, NULL, NULL, NULL),
 ('X58.XXXA', 'Exposure to other specified factors, initial encounter', 1, NULL, NULL, NULL, NULL, NULL, NULL, NULL),
+('X31', 'Exposure to excessive natural cold', 0, NULL, NULL, NULL, NULL, NULL, NULL, NULL),
+('X31.XXXA', 'Exposure to excessive natural cold, initial encounter', 1, NULL, NULL, NULL, NULL, NULL, NULL, NULL),
 ('I10', 'Essential (primary) hypertension', 1, 'high blood pressure; hypertension (arterial) (benign) (essential) (malignant) (primary) (systemic)', 'hypertensive disease complicating pregnancy, childbirth and the puerperium (O10-O11, O13-O16)', 'essential (primary) hypertension involving vessels of brain (I60-I69); essential (primary) hypertension involving vessels of eye (H35.0-)', NULL, NULL, NULL, NULL),
 ('J06.9', 'Acute upper respiratory infection, unspecified', 1, NULL, NULL, NULL, NULL, NULL, NULL, NULL),
 ('J18.9', 'Pneumonia, unspecified organism', 1, NULL, NULL, NULL, NULL, NULL, NULL, 'CC'),
@@ -172,10 +174,10 @@ INSERT INTO ICD10_neo (pkey, name, parentname, Malignant_Primary, Malignant_Seco
 (5, 'main bronchus', 'Lung', 'C34.0-', 'C78.0-', 'D02.2-', 'D14.3-', 'D38.1', 'D49.1');
 
 INSERT INTO ICD10_drug_index (substance, Parentid, SortID) VALUES
-('4-Aminophenol derivatives', '4', '1'),
-('Acetaminophen', 'A', '2'),
-('Acetylsalicylic acid (salts)', 'A', '10'),
-('Aspirin', 'A', '9');
+('4-Aminophenol derivatives', '4', 1),
+('Acetaminophen', 'A', 2),
+('Acetylsalicylic acid (salts)', 'A', 10),
+('Aspirin', 'A', 9);
 
 INSERT INTO ICD10_drug (pkey, Substance, parentname, unintentional, "self-harm", Assault, Undetermined, effect, Underdosing) VALUES
 (1, '4-Aminophenol derivatives', NULL, 'T39.1X1-', 'T39.1X2-', 'T39.1X3-', 'T39.1X4-', 'T39.1X5-', 'T39.1X6-'),

@@ -90,6 +90,9 @@ Public Class TableTests
         form.txtQuery4Auto.Text = "4-Aminophenol derivatives"
         Assert.Empty(Dialogs(AddressOf form.btnQuery4.PerformClick))
         Assert.Equal("4\4-Aminophenol derivatives", form.trvIndex4.SelectedNode.FullPath)
+        form.txtQuery4Auto.Text = "Aspirin"
+        form.btnQuery4.PerformClick()
+        Assert.Equal({"Acetaminophen", "Aspirin", "Acetylsalicylic acid (salts)"}, Texts(form.trvIndex4.Nodes("A").Nodes))
         form.txtQuery4Auto.Text = "Zinc"
         Assert.Equal({"搜尋不到所輸入資料!"}, Dialogs(AddressOf form.btnQuery4.PerformClick))
 
