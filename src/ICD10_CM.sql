@@ -117,6 +117,7 @@ INSERT INTO ICD10_desc (code, engdesc, Flag, Includes, Excludes1, Excludes2, oth
 ('X31', 'Exposure to excessive natural cold', 0, NULL, NULL, NULL, NULL, NULL, NULL, NULL),
 ('X31.XXXA', 'Exposure to excessive natural cold, initial encounter', 1, NULL, NULL, NULL, NULL, NULL, NULL, NULL),
 ('I10', 'Essential (primary) hypertension', 1, 'high blood pressure; hypertension (arterial) (benign) (essential) (malignant) (primary) (systemic)', 'hypertensive disease complicating pregnancy, childbirth and the puerperium (O10-O11, O13-O16)', 'essential (primary) hypertension involving vessels of brain (I60-I69); essential (primary) hypertension involving vessels of eye (H35.0-)', NULL, NULL, NULL, NULL),
+('I11.9', 'Hypertensive heart disease without heart failure', 1, NULL, NULL, NULL, NULL, NULL, NULL, NULL),
 ('J06.9', 'Acute upper respiratory infection, unspecified', 1, NULL, NULL, NULL, NULL, NULL, NULL, NULL),
 ('J18.9', 'Pneumonia, unspecified organism', 1, NULL, NULL, NULL, NULL, NULL, NULL, 'CC'),
 ('I21.4', 'Non-ST elevation (NSTEMI) myocardial infarction', 1, NULL, NULL, NULL, NULL, NULL, NULL, 'MCC'),
@@ -143,7 +144,8 @@ INSERT INTO ICD10_idx (serial, name, icdcode, parentid, level, memo) VALUES
 (16, 'with coma', 'E11.641', 15, 4, 'Diabetes, diabetic type 2 with hypoglycemia with coma'),
 (17, 'without coma', 'E11.649', 15, 4, 'Diabetes, diabetic type 2 with hypoglycemia without coma'),
 (18, 'Hyperglycemia, hyperglycemic (transient)', 'R73.9', 0, 0, 'Hyperglycemia, hyperglycemic (transient)'),
-(19, 'Hypertension, hypertensive (accelerated) (benign) (essential) (idiopathic) (malignant) (systemic)', 'I10', 0, 0, 'Hypertension, hypertensive (accelerated) (benign) (essential) (idiopathic) (malignant) (systemic)');
+(19, 'Hypertension, hypertensive (accelerated) (benign) (essential) (idiopathic) (malignant) (systemic)', 'I10', 0, 0, 'Hypertension, hypertensive (accelerated) (benign) (essential) (idiopathic) (malignant) (systemic)'),
+(20, char(160) || 'with' || char(160) || 'heart involvement', 'I11.9', 19, 1, 'Hypertension, hypertensive with heart involvement');
 
 -- Index to External Causes.
 INSERT INTO ICD10_eidx (serial, name, icdcode, parentid, level, memo) VALUES
@@ -157,7 +159,10 @@ INSERT INTO ICD10_eidx (serial, name, icdcode, parentid, level, memo) VALUES
 (8, 'with', NULL, 7, 1, 'Walked into stationary object with'),
 (9, 'subsequent fall', 'W18.09', 8, 2, 'Walked into stationary object with subsequent fall'),
 (10, 'furniture', 'W22.03', 7, 1, 'Walked into stationary object furniture'),
-(11, 'wall', 'W22.01', 7, 1, 'Walked into stationary object wall');
+(11, 'wall', 'W22.01', 7, 1, 'Walked into stationary object wall'),
+-- An entry whose parent row is there but whose grandparent row (99) is not.
+(12, 'natural', NULL, 99, 1, 'Exposure natural'),
+(13, 'cold, excessive', 'X31', 12, 2, 'Exposure natural cold, excessive');
 
 INSERT INTO ICD10_neo_index (name, Parentid, SortID) VALUES
 ('Abdomen, abdominal', 'A', 1),

@@ -266,7 +266,7 @@ Partial Public Class frm_CM
                     End If
                 End If
 
-                Dim dr = dt.Select("name<>'with' and name<>'" & ChrW(160) & "with' and name not like 'with %' and name not like ' with%' ", strsort)
+                Dim dr = dt.Select("name<>'with' and name<>'" & ChrW(160) & "with' and name not like 'with %' and name not like '" & ChrW(160) & "with" & ChrW(160) & "%' ", strsort)
                 If dr.Length > 0 Then
                     For i As Integer = 0 To dr.Length - 1
                         If dr(i).Item(3).ToString <> "" Then

@@ -10,7 +10,7 @@ Partial Public Class frm_CM
         Dim cmd As New System.Data.OleDb.OleDbCommand
         Dim nodes As TreeNode
         Dim nds2() As TreeNode
-        Dim reader As System.Data.OleDb.OleDbDataReader
+        Dim reader As System.Data.OleDb.OleDbDataReader = Nothing
         ' Fetches the parent row of the entry being placed. parentid goes in unquoted, so it must
         ' be numeric text.
         Dim sqlstring As String = "select distinct  left(name,1),serial,name,icdcode,parentid,[Level] from ICD10_eidx where [serial] =" + Replace(parentid.ToString(), "'", "''") + " order by left(name,1), name"
@@ -39,38 +39,46 @@ Partial Public Class frm_CM
             End If
         Else
             connection.Open()
-            cmd.Connection = connection
-            cmd.CommandType = CommandType.Text
-            cmd.CommandText = sqlstring
-            ' Each call keeps its own connection and reader open across the recursive call, so a
-            ' deep entry holds one open connection per level above 0 at once.
-            reader = cmd.ExecuteReader()
+            ' Reader, command and connection are released even when a query or placement throws.
+            Try
+                cmd.Connection = connection
+                cmd.CommandType = CommandType.Text
+                cmd.CommandText = sqlstring
+                ' Each call keeps its own connection and reader open across the recursive call, so a
+                ' deep entry holds one open connection per level above 0 at once.
+                reader = cmd.ExecuteReader()
 
-            ' When no parent row is found, the entry is not placed at all.
-            If reader.HasRows Then
-                reader.Read()
-                ' Place the parent row first, recursively, so its whole chain up to the letter
-                ' node named by the first column exists before this entry is hung under it.
-                AddNodes3(reader(0).ToString, reader(1).ToString, reader(2).ToString, reader(3).ToString, reader(4).ToString, reader(5).ToString)
-                nds2 = trvIndex3.Nodes.Find(reader(1).ToString(), True)
-                nodes = nds2(0)
-                nds2 = nodes.Nodes.Find(serial, True)
+                ' When no parent row is found, the entry is not placed at all.
+                If reader.HasRows Then
+                    reader.Read()
+                    ' Place the parent row first, recursively, so its whole chain up to the letter
+                    ' node named by the first column exists before this entry is hung under it.
+                    AddNodes3(reader(0).ToString, reader(1).ToString, reader(2).ToString, reader(3).ToString, reader(4).ToString, reader(5).ToString)
+                    nds2 = trvIndex3.Nodes.Find(reader(1).ToString(), True)
+                    ' A parent that was not placed, because its own parent row is missing, leaves
+                    ' this entry out as well.
+                    If nds2.Length > 0 Then
+                        nodes = nds2(0)
+                        nds2 = nodes.Nodes.Find(serial, True)
 
-                If nds2.Length = 0 Then
-                    nds2 = trvIndex3.Nodes.Find(reader(1).ToString, True)
-                    nodes = nds2(0)
-                    nodes.Nodes.Add(serial, name, icdcode, serial)
-                    If icdcode <> "" Then
-                        nodes.LastNode.ForeColor = Color.Red
+                        If nds2.Length = 0 Then
+                            nds2 = trvIndex3.Nodes.Find(reader(1).ToString, True)
+                            nodes = nds2(0)
+                            nodes.Nodes.Add(serial, name, icdcode, serial)
+                            If icdcode <> "" Then
+                                nodes.LastNode.ForeColor = Color.Red
+                            End If
+                        End If
                     End If
+
                 End If
 
-            End If
-
-            reader.Close()
-            cmd.Dispose()
-            connection.Close()
-            connection.Dispose()
+            Finally
+                If reader IsNot Nothing Then reader.Close()
+                cmd.Dispose()
+                connection.Close()
+                connection.Dispose()
+            End Try
         End If
     End Sub
 #End Region

@@ -43,6 +43,12 @@ Public Class IndexTests
         tree.SelectedNode = Child(withNode, "hyperosmolarity")
         Assert.Equal("CC", form.Label27.Text)
         Assert.True(form.Label27.Visible)
+
+        ' A name written with non-breaking spaces around 'with' is listed once.
+        tree.Nodes("H").Expand()
+        Dim hypertension = tree.Nodes("H").Nodes(1)
+        hypertension.Expand()
+        Assert.Equal({ChrW(160) & "with" & ChrW(160) & "heart involvement"}, Texts(hypertension.Nodes))
     End Sub
 
     <Fact>
@@ -122,6 +128,11 @@ Public Class IndexTests
         form.txtQuery3.Text = "walked"
         form.btnQuery3.PerformClick()
         Assert.Equal({"with", "furniture", "wall"}, Texts(tree.Nodes("W").Nodes(0).Nodes))
+        ' An entry whose parent cannot be placed is left out; the other matches are shown.
+        form.txtQuery3.Text = "cold"
+        form.btnQuery3.PerformClick()
+        Assert.Equal("A\Accident (to)\caused by, due to\cold, excessive", tree.Nodes.Find("4", True).Single().FullPath)
+        Assert.Empty(tree.Nodes.Find("13", True))
         form.txtQuery3.Text = "zebra"
         Assert.Equal({"搜尋不到所輸入資料!"}, Dialogs(AddressOf form.btnQuery3.PerformClick))
 
