@@ -3,8 +3,9 @@ Imports System.Data.OleDb
 Public Class CM
 
     Public Function GetData(ByVal sql As String) As DataTable
+        Dim cnclass As OleDbConnection = Nothing
         Try
-            Dim cnclass As New OleDbConnection(cntxt)
+            cnclass = New OleDbConnection(cntxt)
             Dim dt As DataTable
             Dim da As OleDbDataAdapter
             Dim cmd As OleDbCommand
@@ -22,7 +23,9 @@ Public Class CM
             ' Nothing.
             MsgBox(exp.ToString)
             Return Nothing
-
+        Finally
+            ' The connection is closed on failure as well.
+            If cnclass IsNot Nothing Then cnclass.Close()
         End Try
     End Function
     Public Function SelectDistinct( _

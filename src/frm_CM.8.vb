@@ -542,8 +542,8 @@ Partial Public Class frm_CM
 
         If Replace(txtKeyword2.Text, " ", "") = "" Then
             MsgBox("請輸入要查詢的關鍵字")
-            txtKeyword.SelectAll()
-            txtKeyword.Focus()
+            txtKeyword2.SelectAll()
+            txtKeyword2.Focus()
             Exit Sub
         End If
         ' Radio buttons from the previous search are removed before new ones are created.
@@ -571,8 +571,8 @@ Partial Public Class frm_CM
 
         If txtcode = "" Then
             MsgBox("請輸入要查詢的關鍵字")
-            txtKeyword.SelectAll()
-            txtKeyword.Focus()
+            txtKeyword2.SelectAll()
+            txtKeyword2.Focus()
             Exit Sub
         End If
 
@@ -615,8 +615,8 @@ Partial Public Class frm_CM
             Label22.Visible = False
             ShowWaitGif(PictureBox6, False)
             MsgBox("找不到要查詢的資料")
-            txtKeyword.SelectAll()
-            txtKeyword.Focus()
+            txtKeyword2.SelectAll()
+            txtKeyword2.Focus()
             Exit Sub
         End If
     End Sub

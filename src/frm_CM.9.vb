@@ -23,6 +23,10 @@ Partial Public Class frm_CM
 
         g.TextRenderingHint = System.Drawing.Text.TextRenderingHint.ClearTypeGridFit
         g.DrawString(CType(sender, TabControl).TabPages(e.Index).Text, f1, s1, tabTextArea, sf)
+        p1.Dispose()
+        f1.Dispose()
+        s1.Dispose()
+        sf.Dispose()
     End Sub
 #Region "查詢"
     '--------------------查詢--------------------
@@ -318,8 +322,8 @@ Partial Public Class frm_CM
             Label22.Visible = False
             ShowWaitGif(PictureBox6, False)
             MsgBox("找不到要查詢的資料")
-            txtKeyword.SelectAll()
-            txtKeyword.Focus()
+            txtKeyword2.SelectAll()
+            txtKeyword2.Focus()
         End If
     End Sub
 
@@ -330,6 +334,7 @@ Partial Public Class frm_CM
                 For Each ctl As Control In Me.TabPage6.Controls
                     If ctl.Name = rdo(i) Then
                         Me.TabPage6.Controls.Remove(ctl)
+                        ctl.Dispose()
                     End If
                 Next
             Next
@@ -445,10 +450,10 @@ Partial Public Class frm_CM
         End If
         QueryString = QueryString & " Order by Code "
         myAdapter = New OleDbDataAdapter(QueryString, myCon)
-        myAdapter.Fill(SQLSelect)
         Label23.Visible = True
         ShowWaitGif(PictureBox2, True)
         System.Windows.Forms.Application.DoEvents()
+        myAdapter.Fill(SQLSelect)
 
         If Not SQLSelect.Tables.Count = 0 Then
             DataGridView2.DataSource = SQLSelect.Tables(0).DefaultView
