@@ -259,8 +259,8 @@ Public Class frmContent
         If Showtype = True Then
             p.Visible = True
             p.Image = My.Resources.Resource1.loadingpic
-            p.Height = My.Resources.Resource1.loadingpic.Height
-            p.Width = My.Resources.Resource1.loadingpic.Width
+            p.Height = p.Image.Height
+            p.Width = p.Image.Width
 
         Else
             p.Visible = False

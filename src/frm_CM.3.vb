@@ -252,8 +252,8 @@ Partial Public Class frm_CM
       p.Visible = True
       p.Image = My.Resources.Resource1.loadingpic
       ' The picture box is sized to the loading image so it is shown whole.
-      p.Height = My.Resources.Resource1.loadingpic.Height
-      p.Width = My.Resources.Resource1.loadingpic.Width
+      p.Height = p.Image.Height
+      p.Width = p.Image.Width
     Else
       p.Visible = False
     End If
