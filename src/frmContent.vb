@@ -45,7 +45,7 @@ Public Class frmContent
         txtCode1.Text = icdCode
 
         Dim LineTab As String = vbCrLf & vbCrLf
-        Dim Row = 0
+        Dim NextStart = 0
         Dim Tail As String = "  "
         ' Mono's RichTextBox keeps each vbCrLf as two characters, so the two CRLFs advance selection
         ' offsets by 4.
@@ -57,13 +57,13 @@ Public Class frmContent
 
         If ir > 0 Then
             Dim Ci = -1
-            Dim Txt(), desc(), Temp(), CodeL() As String
+            Dim Txt(), TxtLen(), TxtStyle(), TxtStart() As String
             ' Each row gets 17 slots: slot 0 holds engdesc and slots 1 to 16 hold other1 to
             ' other16. Ci always equals ii.
             ReDim Txt(17 * ir - 1)
-            ReDim desc(17 * ir - 1)
-            ReDim Temp(17 * ir - 1)
-            ReDim CodeL(17 * ir - 1)
+            ReDim TxtLen(17 * ir - 1)
+            ReDim TxtStyle(17 * ir - 1)
+            ReDim TxtStart(17 * ir - 1)
 
             For ii = 0 To ir - 1
                 Dim isWrite As Boolean = False
@@ -195,15 +195,15 @@ Public Class frmContent
             For iii = 0 To UBound(Txt)
                 If iii Mod 17 = 0 Then '----------每17行的第0行
                     If Txt(iii) <> "" Then
-                        ' CodeL, desc and Temp store each line's start offset, length and style,
-                        ' for the styling pass below.
-                        CodeL(iii) = Row
-                        Temp(iii) = "1"
+                        ' TxtStart, TxtLen and TxtStyle store each line's start offset, length and
+                        ' style, for the styling pass below.
+                        TxtStart(iii) = NextStart
+                        TxtStyle(iii) = "1"
                         txtDesc1.Text = txtDesc1.Text & Txt(iii) & LineTab
-                        desc(iii) = Txt(iii).Length
-                        ' Row is the offset of the next line. A 20-character heading moves it from
-                        ' 0 to 22.
-                        Row += Txt(iii).Length + LineTabLen
+                        TxtLen(iii) = Txt(iii).Length
+                        ' NextStart is the offset of the next line. A 20-character heading moves it
+                        ' from 0 to 24.
+                        NextStart += Txt(iii).Length + LineTabLen
                     End If
                 Else '----------每17行除了第0行剩下的16行
                     If Txt(iii) <> "" Then
@@ -211,18 +211,18 @@ Public Class frmContent
                             ' The leading "|" is dropped, so the result is one character longer
                             ' than the source line.
                             Dim value11 = "  " & Microsoft.VisualBasic.Right(Txt(iii), Txt(iii).Length - 1)
-                            CodeL(iii) = Row
-                            Temp(iii) = "2"
+                            TxtStart(iii) = NextStart
+                            TxtStyle(iii) = "2"
                             txtDesc1.Text = txtDesc1.Text & value11 & LineTab
-                            desc(iii) = value11.Length
-                            Row += value11.Length + LineTabLen
+                            TxtLen(iii) = value11.Length
+                            NextStart += value11.Length + LineTabLen
                         Else
                             Dim value12 = "  " & Txt(iii)
-                            CodeL(iii) = Row
-                            Temp(iii) = "3"
+                            TxtStart(iii) = NextStart
+                            TxtStyle(iii) = "3"
                             txtDesc1.Text = txtDesc1.Text & value12 & LineTab
-                            desc(iii) = value12.Length
-                            Row += value12.Length + LineTabLen
+                            TxtLen(iii) = value12.Length
+                            NextStart += value12.Length + LineTabLen
                         End If
                     End If
                 End If
@@ -231,18 +231,18 @@ Public Class frmContent
             Dim tj As Integer
             ' Styling waits until all text is in, because each Text assignment above replaces the
             ' content and drops earlier formatting.
-            For tj = UBound(Temp) To 0 Step -1
-                Select Case Temp(tj)
+            For tj = UBound(TxtStyle) To 0 Step -1
+                Select Case TxtStyle(tj)
                     Case "1"
-                        txtDesc1.Select(CodeL(tj), desc(tj))
+                        txtDesc1.Select(TxtStart(tj), TxtLen(tj))
                         txtDesc1.SelectionFont = New Font("Consolas", 14, FontStyle.Bold)
                         txtDesc1.SelectionColor = Color.Black
                     Case "2"
-                        txtDesc1.Select(CodeL(tj), desc(tj))
+                        txtDesc1.Select(TxtStart(tj), TxtLen(tj))
                         txtDesc1.SelectionFont = New Font("Consolas", 12, FontStyle.Italic)
                         txtDesc1.SelectionColor = Color.Blue
                     Case "3"
-                        txtDesc1.Select(CodeL(tj), desc(tj))
+                        txtDesc1.Select(TxtStart(tj), TxtLen(tj))
                         txtDesc1.SelectionFont = New Font("Consolas", 12, FontStyle.Regular)
                         txtDesc1.SelectionColor = Color.Black
                 End Select

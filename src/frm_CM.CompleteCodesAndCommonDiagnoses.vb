@@ -344,7 +344,7 @@ Partial Public Class frm_CM
 #End Region
 
 #Region "查詢"
-    Private Sub Clern1()
+    Private Sub ClearBatchView()
         DataGridView2.DataSource = Nothing
         CreateBatchViewHeader()
         ToolStripStatusLabel1.Text = ""
@@ -473,7 +473,7 @@ Partial Public Class frm_CM
     End Sub
 
     Private Sub Button2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button2.Click
-        Clern1()
+        ClearBatchView()
         ' With neither option checked, SelSql would build a query holding only the order clause,
         ' so stop here.
         If Rab9.Checked = False And Rab10.Checked = False Then
@@ -659,7 +659,7 @@ Partial Public Class frm_CM
             Button2.Visible = False
             Label26.Visible = False
             '清除dataGirdview2
-            Clern1()
+            ClearBatchView()
 
 
         End If
@@ -681,7 +681,7 @@ Partial Public Class frm_CM
             Button2.Visible = False
             Label26.Visible = False
             '清除dataGirdview2
-            Clern1()
+            ClearBatchView()
 
 
         End If
@@ -717,7 +717,7 @@ Partial Public Class frm_CM
             SelSql()
         Else
             ComboBox2.Items.Clear()
-            Clern1()
+            ClearBatchView()
         End If
 
     End Sub

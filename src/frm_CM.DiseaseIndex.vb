@@ -185,7 +185,7 @@ Partial Public Class frm_CM
 
                 ' If the expanded node carries a code, its details are shown as well.
                 If e.Node.ImageKey.ToString <> "" Then
-                    Call Iidex1_result(Replace(e.Node.ImageKey.ToString(), "'", "''"))
+                    Call Index1_result(Replace(e.Node.ImageKey.ToString(), "'", "''"))
                 End If
             Else
                 e.Node.Nodes.Clear()
@@ -279,7 +279,7 @@ Partial Public Class frm_CM
                 End If
 
                 If e.Node.ImageKey.ToString <> "" Then
-                    Call Iidex1_result(Replace(e.Node.ImageKey.ToString(), "'", "''"))
+                    Call Index1_result(Replace(e.Node.ImageKey.ToString(), "'", "''"))
                 End If
             End If
         End If
@@ -293,7 +293,7 @@ Partial Public Class frm_CM
     ''' characters or fewer matches only itself. The caller passes icdcode with quotes already
     ''' doubled.
     ''' </summary>
-    Private Sub Iidex1_result(ByVal icdcode As String)
+    Private Sub Index1_result(ByVal icdcode As String)
         Dim wcode As String = " code ='" & icdcode & "'"
         For i As Integer = 1 To icdcode.Length - 3
             wcode &= " or (code ='" & Mid(icdcode, 1, icdcode.Length - i) & "' and flag= false)"
@@ -328,14 +328,14 @@ Partial Public Class frm_CM
         Dim intCount As Integer = DS.Rows.Count
         If intCount > 0 Then
             Dim titlestr() As String
-            Dim constrstart(), displencol(), flagcol() As String
+            Dim titlelen(), titlestart(), flagcol() As String
             Dim ct As Integer = -1
             ' Each result row owns 17 slots. Slot 0 holds engdesc, later prefixed with the code,
             ' and slots 1 to 16 hold other1 to other16. Row i uses indexes 17*i to 17*i+16, since
             ' ct always equals i. The other three arrays share this layout.
             titlestr = New String(17 * intCount - 1) {}
-            constrstart = New String(17 * intCount - 1) {}
-            displencol = New String(17 * intCount - 1) {}
+            titlelen = New String(17 * intCount - 1) {}
+            titlestart = New String(17 * intCount - 1) {}
             flagcol = New String(17 * intCount - 1) {}
 
             Dim IsFixFlag As Boolean
@@ -486,15 +486,15 @@ Partial Public Class frm_CM
                 txtex21.ScrollBars = ScrollBars.None
             End If
             cc1 = 0
-            ' Builds the text and records each entry's start offset (displencol), length
-            ' (constrstart) and style (flagcol). Empty slots add nothing.
+            ' Builds the text and records each entry's start offset (titlestart), length
+            ' (titlelen) and style (flagcol). Empty slots add nothing.
             For i = 0 To UBound(titlestr)
                 If i Mod 17 = 0 Then
                     If titlestr(i) <> "" Then
-                        displencol(i) = cc1
+                        titlestart(i) = cc1
                         flagcol(i) = "1"
                         txtDesc1.Text &= titlestr(i) & t2
-                        constrstart(i) = titlestr(i).Length
+                        titlelen(i) = titlestr(i).Length
                         cc1 = cc1 + titlestr(i).Length + linelen
                     End If
 
@@ -506,17 +506,17 @@ Partial Public Class frm_CM
                         If Microsoft.VisualBasic.Left(titlestr(i), 1) = "|" Then
                             t1 = "  " & Microsoft.VisualBasic.Right(titlestr(i), (titlestr(i).Length - 1))
 
-                            displencol(i) = cc1
+                            titlestart(i) = cc1
                             flagcol(i) = "2"
                             txtDesc1.Text &= t1 & t2
-                            constrstart(i) = t1.Length
+                            titlelen(i) = t1.Length
                             cc1 = cc1 + t1.Length + linelen
                         Else
                             t1 = line & titlestr(i)
-                            displencol(i) = cc1
+                            titlestart(i) = cc1
                             flagcol(i) = "3"
                             txtDesc1.Text &= t1 & t2
-                            constrstart(i) = t1.Length
+                            titlelen(i) = t1.Length
                             cc1 = cc1 + t1.Length + linelen
                         End If
                     End If
@@ -532,15 +532,15 @@ Partial Public Class frm_CM
             For z = UBound(flagcol) To 0 Step -1
                 Select Case flagcol(z)
                     Case "1"
-                        txtDesc1.Select(displencol(z), constrstart(z))
+                        txtDesc1.Select(titlestart(z), titlelen(z))
                         txtDesc1.SelectionFont = New Font("Consolas", 14, System.Drawing.FontStyle.Bold)
                         txtDesc1.SelectionColor = Color.Black
                     Case "2"
-                        txtDesc1.Select(displencol(z), constrstart(z))
+                        txtDesc1.Select(titlestart(z), titlelen(z))
                         txtDesc1.SelectionFont = New Font("Consolas", 12, Drawing.FontStyle.Italic)
                         txtDesc1.SelectionColor = Color.Blue
                     Case "3"
-                        txtDesc1.Select(displencol(z), constrstart(z))
+                        txtDesc1.Select(titlestart(z), titlelen(z))
                         txtDesc1.SelectionFont = New Font("Consolas", 12, Drawing.FontStyle.Regular)
                         txtDesc1.SelectionColor = Color.Black
                 End Select

@@ -8,11 +8,11 @@ Partial Public Class frm_CM
 
         Dim sqlstr4 As String = ""
         Dim wcode_array() As String
-        ' CountWords collapses runs of spaces so Split yields no empty words between them. An
+        ' CollapseSpaces leaves single spaces, so Split yields no empty words between them. An
         ' empty box still yields one empty word, giving like '%%', which matches every substance.
-        Dim seach_word As String = CountWords(CountWords(txtQuery4.Text.ToString.Trim))
+        Dim search_word As String = CollapseSpaces(CollapseSpaces(txtQuery4.Text.ToString.Trim))
 
-        wcode_array = seach_word.Split(New Char() {" "c})
+        wcode_array = search_word.Split(New Char() {" "c})
 
         ' Every word must appear in substance. For "iron salt" this builds ( [substance] like
         ' '%iron%' and [substance] like '%salt%') . Single quotes are doubled so a word cannot end
@@ -153,7 +153,7 @@ Partial Public Class frm_CM
 
     End Sub
     Public Sub ChkData_e(icode As String, Sql As String) '顯示索引頁與內容頁
-        Dim DescRow As Integer = 0
+        Dim DescStart As Integer = 0
         Dim sReturn As String = vbNewLine & vbNewLine
         Dim DescShift1 As String = "  "
         Dim DescShift2 As String = "  "
@@ -174,9 +174,9 @@ Partial Public Class frm_CM
             ' Each result row gets 17 slots: slot 0 for engdesc and slots 1 to 16 for other1 to
             ' other16. Row i uses slots i*17 to i*17+16, because k always equals i.
             Dim Desc(17 * nRows - 1) As String
-            Dim NumAry(17 * nRows - 1) As String
-            Dim RowAry(17 * nRows - 1) As String
-            Dim ColAry(17 * nRows - 1) As String
+            Dim LenAry(17 * nRows - 1) As String
+            Dim StartAry(17 * nRows - 1) As String
+            Dim StyleAry(17 * nRows - 1) As String
 
             For i = 0 To nRows - 1
 
@@ -341,58 +341,58 @@ Partial Public Class frm_CM
                 txtex24.ScrollBars = ScrollBars.None
             End If
 
-            ' RowAry holds character offsets into txtDesc4, counted from 0, so txtDesc4 must be
+            ' StartAry holds character offsets into txtDesc4, counted from 0, so txtDesc4 must be
             ' empty on entry or every styled range will be shifted.
             For i = 0 To UBound(Desc)
 
                 If i Mod 17 = 0 Then
                     If Desc(i) <> "" Then
-                        RowAry(i) = DescRow
-                        ColAry(i) = "1"
+                        StartAry(i) = DescStart
+                        StyleAry(i) = "1"
                         txtDesc4.Text = txtDesc4.Text & Desc(i) & sReturn
-                        NumAry(i) = Desc(i).Length         ' count Desc 
-                        DescRow = DescRow + Desc(i).Length + QTYShift
+                        LenAry(i) = Desc(i).Length         ' count Desc 
+                        DescStart = DescStart + Desc(i).Length + QTYShift
                     End If
 
                 Else
                     If Desc(i) <> "" Then
-                        ' A leading "|" is replaced by two spaces and styled italic blue (column
+                        ' A leading "|" is replaced by two spaces and styled italic blue (style
                         ' "2"). Other entries get two spaces and regular black.
                         If Strings.Left(Desc(i), 1) = "|" Then
                             uDesc = DescShift2 & Strings.Right(Desc(i), Desc(i).Length - 1) 'if Desc = | , add space for uDesc
-                            RowAry(i) = DescRow
-                            ColAry(i) = "2"
+                            StartAry(i) = DescStart
+                            StyleAry(i) = "2"
                             txtDesc4.Text = txtDesc4.Text & uDesc & sReturn
-                            NumAry(i) = uDesc.Length 'count uDesc
-                            DescRow = DescRow + uDesc.Length + QTYShift
+                            LenAry(i) = uDesc.Length 'count uDesc
+                            DescStart = DescStart + uDesc.Length + QTYShift
                         Else
                             uDesc = DescShift1 & Desc(i) 'add 2 space for Desc
-                            RowAry(i) = DescRow
-                            ColAry(i) = "3"
+                            StartAry(i) = DescStart
+                            StyleAry(i) = "3"
                             txtDesc4.Text = txtDesc4.Text & uDesc & sReturn
-                            NumAry(i) = uDesc.Length   ' count Desc
-                            DescRow = DescRow + uDesc.Length + QTYShift
+                            LenAry(i) = uDesc.Length   ' count Desc
+                            DescStart = DescStart + uDesc.Length + QTYShift
                         End If
                     End If
                 End If
 
             Next
 
-            For i = UBound(ColAry) To 0 Step -1
-                ' Empty slots leave ColAry as Nothing and match no case, so they get no styling.
-                Select Case ColAry(i)
+            For i = UBound(StyleAry) To 0 Step -1
+                ' Empty slots leave StyleAry as Nothing and match no case, so they get no styling.
+                Select Case StyleAry(i)
                     Case "1"       'Header
-                        txtDesc4.Select(RowAry(i), NumAry(i))
+                        txtDesc4.Select(StartAry(i), LenAry(i))
                         txtDesc4.SelectionFont = New Font("Consolas", 14, FontStyle.Bold)
                         txtDesc4.SelectionColor = System.Drawing.Color.Black
 
                     Case "2"    '|
-                        txtDesc4.Select(RowAry(i), NumAry(i))
+                        txtDesc4.Select(StartAry(i), LenAry(i))
                         txtDesc4.SelectionFont = New Font("Consolas", 12, FontStyle.Italic)
                         txtDesc4.SelectionColor = System.Drawing.Color.Blue
 
                     Case "3"      'Regular
-                        txtDesc4.Select(RowAry(i), NumAry(i))
+                        txtDesc4.Select(StartAry(i), LenAry(i))
                         txtDesc4.SelectionFont = New Font("Consolas", 12, FontStyle.Regular)
                         txtDesc4.SelectionColor = System.Drawing.Color.Black
 
@@ -620,7 +620,7 @@ Partial Public Class frm_CM
             Exit Sub
         End If
     End Sub
-    Private Function CountWords(ByVal strText As String) As String
+    Private Function CollapseSpaces(ByVal strText As String) As String
 
         ' Each pass halves runs of spaces and shortens the string, so the loop ends. "a    b"
         ' becomes "a b".
@@ -646,7 +646,7 @@ Partial Public Class frm_CM
             ' Tab 6 resets its own controls and does not update tabIdx, so tabIdx keeps the last
             ' tab other than 6.
             Case 6
-                Clern1()
+                ClearBatchView()
 
                 ComboBox1.Visible = False
                 ComboBox2.Visible = False

@@ -249,7 +249,7 @@ Partial Public Class frm_CM
     ''' Looks up several codes typed together and separated by AND. The display is built the same
     ''' way as in ChkData_c, but Flag and CC_MCC are not consulted and Label28 is never touched.
     ''' </summary>
-    Private Sub Iidex3_TwoCode_result(ByVal icdcode As String) '雙code查詢
+    Private Sub Index3_TwoCode_result(ByVal icdcode As String) '雙code查詢
         ' The input is uppercased before splitting, so "and" also separates codes. The split is on
         ' the bare letters, not on a word with spaces around it.
         Dim tmpStrIdx_Split() As String = Split(icdcode.ToUpper.Trim, "AND") '分離出所有icdcode

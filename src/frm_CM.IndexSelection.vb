@@ -4,7 +4,7 @@ Partial Public Class frm_CM
 #Region "Index"
 #Region "Btn_Code"
 
-#Region "তথ্যউদৱতহ"
+#Region "External Cause Nodes"
     Private Sub AddNodes3(ByVal nIndex As String, ByVal serial As String, ByVal name As String, ByVal icdcode As String, ByVal parentid As String, ByVal level As String)
         Dim connection As New System.Data.OleDb.OleDbConnection(cntxt)
         Dim cmd As New System.Data.OleDb.OleDbCommand
@@ -89,11 +89,11 @@ Partial Public Class frm_CM
         If trvIndex1.SelectedNode.Level = 0 Then
             ' ImageKey holds the node's code. A node without one only clears the text fields.
             If trvIndex1.SelectedNode.ImageKey.ToString <> "" Then
-                Iidex1_result(Replace(trvIndex1.SelectedNode.ImageKey.ToString, "'", "''").Replace("-", ""))
+                Index1_result(Replace(trvIndex1.SelectedNode.ImageKey.ToString, "'", "''").Replace("-", ""))
             End If
         Else
             If trvIndex1.SelectedNode.ImageKey.ToString <> "" Then
-                Iidex1_result(Replace(trvIndex1.SelectedNode.ImageKey.ToString, "'", "''").Replace("-", ""))
+                Index1_result(Replace(trvIndex1.SelectedNode.ImageKey.ToString, "'", "''").Replace("-", ""))
             End If
         End If
     End Sub
@@ -164,7 +164,7 @@ Partial Public Class frm_CM
                 Next
             End If
             If trvIndex1.SelectedNode.ImageKey.ToString <> "" Then
-                Iidex1_result(Replace(trvIndex1.SelectedNode.ImageKey.ToString, "'", "''"))
+                Index1_result(Replace(trvIndex1.SelectedNode.ImageKey.ToString, "'", "''"))
             End If
         End If
     End Sub
@@ -184,11 +184,11 @@ Partial Public Class frm_CM
             ' This ImageKey value names two codes and goes to its own lookup. UCase makes the
             ' comparison case-insensitive.
             If UCase(trvIndex3.SelectedNode.ImageKey.ToString) = "T17 AND T18" Then
-                Iidex3_TwoCode_result(Replace(trvIndex3.SelectedNode.ImageKey.ToString, "'", "''").Replace("-", ""))
+                Index3_TwoCode_result(Replace(trvIndex3.SelectedNode.ImageKey.ToString, "'", "''").Replace("-", ""))
             Else
                 ' Quotes are doubled for the SQL literal, and dashes are removed before the
                 ' lookup.
-                Iidex3_result(Replace(trvIndex3.SelectedNode.ImageKey.ToString, "'", "''").Replace("-", ""))
+                Index3_result(Replace(trvIndex3.SelectedNode.ImageKey.ToString, "'", "''").Replace("-", ""))
             End If
         End If
     End Sub
@@ -255,16 +255,16 @@ Partial Public Class frm_CM
                 Next
             End If
             If trvIndex3.SelectedNode.ImageKey.ToString <> "" Then
-                Iidex1_result(Replace(trvIndex3.SelectedNode.ImageKey.ToString, "'", "''"))
+                Index1_result(Replace(trvIndex3.SelectedNode.ImageKey.ToString, "'", "''"))
             End If
         End If
     End Sub
 
 #Region "Neoplasm"
     Private Sub AfterSelect21()
-        Dim dv As New DataTable
+        Dim dt As New DataTable
 
-        Dim dt As Integer
+        Dim i As Integer
         Dim filtered As DataTable
         Dim idxSql As String
         Dim idxSql2 As String
@@ -274,10 +274,10 @@ Partial Public Class frm_CM
             ' clears and reloads them every time.
             If trvIndex2.SelectedNode.Nodes.Count = 0 Then
                 idxSql = "select name  from ICD10_neo_index where Parentid like '" + Replace(trvIndex2.SelectedNode.Text.ToString, "'", "''") & "%' order by SortID"
-                dv = CM.GetData(idxSql)
-                If dv.Rows.Count > 0 Then
-                    For dt = 0 To dv.Rows.Count - 1
-                        trvIndex2.SelectedNode.Nodes.Add(dv.Rows(dt)(0).ToString, dv.Rows(dt)(0).ToString)
+                dt = CM.GetData(idxSql)
+                If dt.Rows.Count > 0 Then
+                    For i = 0 To dt.Rows.Count - 1
+                        trvIndex2.SelectedNode.Nodes.Add(dt.Rows(i)(0).ToString, dt.Rows(i)(0).ToString)
                     Next
                 End If
             End If
@@ -320,17 +320,17 @@ Partial Public Class frm_CM
     End Sub
 
     Private Sub AfterSelect22()
-        Dim dv As New DataTable
-        Dim dt As Integer
+        Dim dt As New DataTable
+        Dim i As Integer
         Dim idxSql As String
         cleartxt2()
         If trvIndex2.SelectedNode.Level = 0 Then
             trvIndex2.SelectedNode.Nodes.Clear()
             idxSql = "select name  from ICD10_neo_index where Parentid like '" + Replace(trvIndex2.SelectedNode.Text.ToString, "'", "''") & "%' order by SortID"
-            dv = CM.GetData(idxSql)
-            If dv.Rows.Count > 0 Then
-                For dt = 0 To dv.Rows.Count - 1
-                    trvIndex2.SelectedNode.Nodes.Add(dv.Rows(dt)(0).ToString, dv.Rows(dt)(0).ToString)
+            dt = CM.GetData(idxSql)
+            If dt.Rows.Count > 0 Then
+                For i = 0 To dt.Rows.Count - 1
+                    trvIndex2.SelectedNode.Nodes.Add(dt.Rows(i)(0).ToString, dt.Rows(i)(0).ToString)
                 Next
             End If
         End If
@@ -340,9 +340,9 @@ Partial Public Class frm_CM
 #Region "Drug"
 
     Private Sub AfterSelect41()
-        Dim dv As New DataTable
+        Dim dt As New DataTable
 
-        Dim dt As Integer
+        Dim i As Integer
         Dim filtered As DataTable
         Dim idxSql As String
         Dim idxSql2 As String
@@ -351,10 +351,10 @@ Partial Public Class frm_CM
             If trvIndex4.SelectedNode.Nodes.Count = 0 Then
                 ' Children are the substances whose name starts with the node text.
                 idxSql = "select substance from ICD10_drug_index where substance like '" + Replace(trvIndex4.SelectedNode.Text.ToString, "'", "''") & "%'"
-                dv = CM.GetData(idxSql)
-                If dv.Rows.Count > 0 Then
-                    For dt = 0 To dv.Rows.Count - 1
-                        trvIndex4.SelectedNode.Nodes.Add(dv.Rows(dt)(0).ToString, dv.Rows(dt)(0).ToString)
+                dt = CM.GetData(idxSql)
+                If dt.Rows.Count > 0 Then
+                    For i = 0 To dt.Rows.Count - 1
+                        trvIndex4.SelectedNode.Nodes.Add(dt.Rows(i)(0).ToString, dt.Rows(i)(0).ToString)
                     Next
                 End If
             End If
@@ -394,8 +394,8 @@ Partial Public Class frm_CM
     End Sub
 
     Private Sub AfterSelect42()
-        Dim dv As New DataTable
-        Dim dt As Integer
+        Dim dt As New DataTable
+        Dim i As Integer
         Dim idxSql As String
         cleartxt4()
         If trvIndex4.SelectedNode.Level = 0 Then
@@ -403,10 +403,10 @@ Partial Public Class frm_CM
             ' Reloads the children on every call, matching Parentid against the node text and
             ' keeping SortID order.
             idxSql = "select substance from ICD10_drug_index where Parentid like '" + Replace(trvIndex4.SelectedNode.Text.ToString, "'", "''") & "%' order by SortID"
-            dv = CM.GetData(idxSql)
-            If dv.Rows.Count > 0 Then
-                For dt = 0 To dv.Rows.Count - 1
-                    trvIndex4.SelectedNode.Nodes.Add(dv.Rows(dt)(0).ToString, dv.Rows(dt)(0).ToString)
+            dt = CM.GetData(idxSql)
+            If dt.Rows.Count > 0 Then
+                For i = 0 To dt.Rows.Count - 1
+                    trvIndex4.SelectedNode.Nodes.Add(dt.Rows(i)(0).ToString, dt.Rows(i)(0).ToString)
                 Next
             End If
         End If
@@ -419,7 +419,7 @@ Partial Public Class frm_CM
         ' Loading runs only with RadioButton5 checked and AutoFlag3 clear. AutoFlag3 is cleared at
         ' the end of every call, so setting it suppresses one expand only.
         If Me.RadioButton5.Checked = True And Me.AutoFlag3 = False Then
-            Dim city As Integer
+            Dim i As Integer
             Dim CMSel As DataTable
             Dim filtered1() As DataRow
             Dim filtered2() As DataRow
@@ -442,16 +442,16 @@ Partial Public Class frm_CM
 
                 filtered1 = CMSel.Select("name='with'")
                 If filtered1.Length > 0 Then
-                    For city = 0 To filtered1.Length - 1
+                    For i = 0 To filtered1.Length - 1
                         ' A non-null fourth column means the row has children of its own. The
                         ' empty child node makes the tree show an expand glyph until expanding
                         ' replaces it with the real children.
-                        If filtered1(city)(3).ToString <> "" Then
-                            e.Node.Nodes.Add(filtered1(city)(0).ToString, filtered1(city)(1).ToString, filtered1(city)(2).ToString, filtered1(city)(0).ToString).Nodes.Add("", "")
+                        If filtered1(i)(3).ToString <> "" Then
+                            e.Node.Nodes.Add(filtered1(i)(0).ToString, filtered1(i)(1).ToString, filtered1(i)(2).ToString, filtered1(i)(0).ToString).Nodes.Add("", "")
                         Else
-                            e.Node.Nodes.Add(filtered1(city)(0).ToString, filtered1(city)(1).ToString, filtered1(city)(2).ToString, filtered1(city)(0).ToString)
+                            e.Node.Nodes.Add(filtered1(i)(0).ToString, filtered1(i)(1).ToString, filtered1(i)(2).ToString, filtered1(i)(0).ToString)
                         End If
-                        If filtered1(city)(2).ToString <> "" Then
+                        If filtered1(i)(2).ToString <> "" Then
                             e.Node.LastNode.ForeColor = Color.Red
                         End If
 
@@ -460,13 +460,13 @@ Partial Public Class frm_CM
 
                 filtered2 = CMSel.Select("name like 'with %'")
                 If filtered2.Length > 0 Then
-                    For city = 0 To filtered2.Length - 1
-                        If filtered2(city)(3).ToString <> "" Then
-                            e.Node.Nodes.Add(filtered2(city)(0).ToString, filtered2(city)(1).ToString, filtered2(city)(2).ToString, filtered2(city)(0).ToString).Nodes.Add("", "")
+                    For i = 0 To filtered2.Length - 1
+                        If filtered2(i)(3).ToString <> "" Then
+                            e.Node.Nodes.Add(filtered2(i)(0).ToString, filtered2(i)(1).ToString, filtered2(i)(2).ToString, filtered2(i)(0).ToString).Nodes.Add("", "")
                         Else
-                            e.Node.Nodes.Add(filtered2(city)(0).ToString, filtered2(city)(1).ToString, filtered2(city)(2).ToString, filtered2(city)(0).ToString)
+                            e.Node.Nodes.Add(filtered2(i)(0).ToString, filtered2(i)(1).ToString, filtered2(i)(2).ToString, filtered2(i)(0).ToString)
                         End If
-                        If filtered2(city)(2).ToString <> "" Then
+                        If filtered2(i)(2).ToString <> "" Then
                             e.Node.LastNode.ForeColor = Color.Red
                         End If
 
@@ -474,13 +474,13 @@ Partial Public Class frm_CM
                 End If
                 filtered3 = CMSel.Select("name<>'with' and name not like 'with %'")
                 If filtered3.Length > 0 Then
-                    For city = 0 To filtered3.Length - 1
-                        If filtered3(city)(3).ToString <> "" Then
-                            e.Node.Nodes.Add(filtered3(city)(0).ToString, filtered3(city)(1).ToString, filtered3(city)(2).ToString, filtered3(city)(0).ToString).Nodes.Add("", "")
+                    For i = 0 To filtered3.Length - 1
+                        If filtered3(i)(3).ToString <> "" Then
+                            e.Node.Nodes.Add(filtered3(i)(0).ToString, filtered3(i)(1).ToString, filtered3(i)(2).ToString, filtered3(i)(0).ToString).Nodes.Add("", "")
                         Else
-                            e.Node.Nodes.Add(filtered3(city)(0).ToString, filtered3(city)(1).ToString, filtered3(city)(2).ToString, filtered3(city)(0).ToString)
+                            e.Node.Nodes.Add(filtered3(i)(0).ToString, filtered3(i)(1).ToString, filtered3(i)(2).ToString, filtered3(i)(0).ToString)
                         End If
-                        If filtered3(city)(2).ToString <> "" Then
+                        If filtered3(i)(2).ToString <> "" Then
                             e.Node.LastNode.ForeColor = Color.Red
                         End If
 
@@ -488,7 +488,7 @@ Partial Public Class frm_CM
                 End If
 
                 If e.Node.ImageKey.ToString <> "" Then
-                    Iidex1_result(Replace(e.Node.ImageKey.ToString, "'", "''"))
+                    Index1_result(Replace(e.Node.ImageKey.ToString, "'", "''"))
                 End If
             Else
                 e.Node.Nodes.Clear()
@@ -506,13 +506,13 @@ Partial Public Class frm_CM
 
                 filtered1 = CMSel.Select("name='with'")
                 If filtered1.Length > 0 Then
-                    For city = 0 To filtered1.Length - 1
-                        If filtered1(city)(3).ToString <> "" Then
-                            e.Node.Nodes.Add(filtered1(city)(0).ToString, filtered1(city)(1).ToString, filtered1(city)(2).ToString, filtered1(city)(0).ToString).Nodes.Add("", "")
+                    For i = 0 To filtered1.Length - 1
+                        If filtered1(i)(3).ToString <> "" Then
+                            e.Node.Nodes.Add(filtered1(i)(0).ToString, filtered1(i)(1).ToString, filtered1(i)(2).ToString, filtered1(i)(0).ToString).Nodes.Add("", "")
                         Else
-                            e.Node.Nodes.Add(filtered1(city)(0).ToString, filtered1(city)(1).ToString, filtered1(city)(2).ToString, filtered1(city)(0).ToString)
+                            e.Node.Nodes.Add(filtered1(i)(0).ToString, filtered1(i)(1).ToString, filtered1(i)(2).ToString, filtered1(i)(0).ToString)
                         End If
-                        If filtered1(city)(2).ToString <> "" Then
+                        If filtered1(i)(2).ToString <> "" Then
                             e.Node.LastNode.ForeColor = Color.Red
                         End If
 
@@ -521,13 +521,13 @@ Partial Public Class frm_CM
 
                 filtered2 = CMSel.Select("name like 'with %'")
                 If filtered2.Length > 0 Then
-                    For city = 0 To filtered2.Length - 1
-                        If filtered2(city)(3).ToString <> "" Then
-                            e.Node.Nodes.Add(filtered2(city)(0).ToString, filtered2(city)(1).ToString, filtered2(city)(2).ToString, filtered2(city)(0).ToString).Nodes.Add("", "")
+                    For i = 0 To filtered2.Length - 1
+                        If filtered2(i)(3).ToString <> "" Then
+                            e.Node.Nodes.Add(filtered2(i)(0).ToString, filtered2(i)(1).ToString, filtered2(i)(2).ToString, filtered2(i)(0).ToString).Nodes.Add("", "")
                         Else
-                            e.Node.Nodes.Add(filtered2(city)(0).ToString, filtered2(city)(1).ToString, filtered2(city)(2).ToString, filtered2(city)(0).ToString)
+                            e.Node.Nodes.Add(filtered2(i)(0).ToString, filtered2(i)(1).ToString, filtered2(i)(2).ToString, filtered2(i)(0).ToString)
                         End If
-                        If filtered2(city)(2).ToString <> "" Then
+                        If filtered2(i)(2).ToString <> "" Then
                             e.Node.LastNode.ForeColor = Color.Red
                         End If
 
@@ -535,13 +535,13 @@ Partial Public Class frm_CM
                 End If
                 filtered3 = CMSel.Select("name<>'with' and name not like 'with %'")
                 If filtered3.Length > 0 Then
-                    For city = 0 To filtered3.Length - 1
-                        If filtered3(city)(3).ToString <> "" Then
-                            e.Node.Nodes.Add(filtered3(city)(0).ToString, filtered3(city)(1).ToString, filtered3(city)(2).ToString, filtered3(city)(0).ToString).Nodes.Add("", "")
+                    For i = 0 To filtered3.Length - 1
+                        If filtered3(i)(3).ToString <> "" Then
+                            e.Node.Nodes.Add(filtered3(i)(0).ToString, filtered3(i)(1).ToString, filtered3(i)(2).ToString, filtered3(i)(0).ToString).Nodes.Add("", "")
                         Else
-                            e.Node.Nodes.Add(filtered3(city)(0).ToString, filtered3(city)(1).ToString, filtered3(city)(2).ToString, filtered3(city)(0).ToString)
+                            e.Node.Nodes.Add(filtered3(i)(0).ToString, filtered3(i)(1).ToString, filtered3(i)(2).ToString, filtered3(i)(0).ToString)
                         End If
-                        If filtered3(city)(2).ToString <> "" Then
+                        If filtered3(i)(2).ToString <> "" Then
                             e.Node.LastNode.ForeColor = Color.Red
                         End If
 
@@ -549,7 +549,7 @@ Partial Public Class frm_CM
                 End If
 
                 If e.Node.ImageKey.ToString <> "" Then
-                    Iidex3_result(Replace(e.Node.ImageKey.ToString, "'", "''"))
+                    Index3_result(Replace(e.Node.ImageKey.ToString, "'", "''"))
                 End If
 
             End If
@@ -560,7 +560,7 @@ Partial Public Class frm_CM
     ''' <summary>
     ''' icdcode is placed in the SQL as given, so callers double its quotes first.
     ''' </summary>
-    Private Sub Iidex3_result(ByVal icdcode As String)
+    Private Sub Index3_result(ByVal icdcode As String)
         Dim txtSql As String
 
         Dim chklen As String

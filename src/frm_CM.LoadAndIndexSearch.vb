@@ -115,7 +115,7 @@ Partial Public Class frm_CM
 
     Me.AutoSizeMode = Windows.Forms.AutoSizeMode.GrowOnly
 
-    Clern1()
+    ClearBatchView()
     CreateBatchViewHeader()
   End Sub
 
@@ -409,7 +409,7 @@ Partial Public Class frm_CM
     trvIndex1.Nodes.Clear()
 
     Dim memoString As String = ""
-    Dim str() As String = CountWords(CountWords(txtQuery1.Text.ToString.Trim)).Split(CChar(" "))
+    Dim str() As String = CollapseSpaces(CollapseSpaces(txtQuery1.Text.ToString.Trim)).Split(CChar(" "))
 
     ' For the words "acute" and "renal" this builds "( [memo] like '%acute%' and  [memo] like
     ' '%renal%') ". A single word gets its closing bracket at once and the loop stops.

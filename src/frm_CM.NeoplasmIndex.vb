@@ -171,7 +171,7 @@ btnQueryClick_Re:
         ' Each typed word must appear somewhere in the name. For example, "acute renal" becomes (
         ' [name] like '%acute%' and [name] like '%renal%') . Single quotes are doubled so they
         ' stay inside the SQL literal.
-        Dim sWord As String = CountWords(CountWords(txtQuery2.Text.ToString.Trim))
+        Dim sWord As String = CollapseSpaces(CollapseSpaces(txtQuery2.Text.ToString.Trim))
         Dim I, K, J As Integer
         words = sWord.Split(" ")
         For I = 0 To UBound(words)
@@ -331,7 +331,7 @@ btnQueryClick_Re:
 
         txtCode2.Text = icode
         Dim NewLineChar As String = vbCrLf & vbCrLf
-        Dim Indent As Integer = 0
+        Dim NextStart As Integer = 0
         Dim sIndent As String = "  "
         ' vbCrLf & vbCrLf is 4 characters, and Mono's RichTextBox keeps each vbCrLf as two characters,
         ' so each paragraph break takes up 4 positions in the control's text.
@@ -505,19 +505,19 @@ btnQueryClick_Re:
                 txtex22.ScrollBars = ScrollBars.None
             End If
 
-            ' Indent is the running character offset where the next paragraph starts. Offsets
-            ' begin at 0, so txtDesc2 must be empty on entry. For example, a 21-character header
-            ' at 0 moves the next start to 23.
+            ' NextStart is the running character offset where the next paragraph starts.
+            ' Offsets begin at 0, so txtDesc2 must be empty on entry. For example, a 21-character
+            ' header at 0 moves the next start to 25.
             For ii = 0 To UBound(tEng)
 
                 If ii Mod 17 = 0 Then   '顯示標題 Header
 
                     If tEng(ii) <> "" Then
-                        tPo(ii) = Indent
+                        tPo(ii) = NextStart
                         tFT(ii) = "1"
                         txtDesc2.Text = txtDesc2.Text & tEng(ii) & NewLineChar
                         tLen(ii) = tEng(ii).Length
-                        Indent = Indent + tEng(ii).Length + DecInd
+                        NextStart = NextStart + tEng(ii).Length + DecInd
                     End If
                 Else                        '顯示內容 Detail
 
@@ -527,19 +527,19 @@ btnQueryClick_Re:
                         ' later styled italic blue instead of regular black.
                         If VB.Left(tEng(ii), 1) = "|" Then
                             Dim temp As String = "  " & VB.Right(tEng(ii), tEng(ii).Length - 1)
-                            tPo(ii) = Indent
+                            tPo(ii) = NextStart
                             tFT(ii) = "2"
                             txtDesc2.Text = txtDesc2.Text & temp & NewLineChar
                             tLen(ii) = temp.Length
-                            Indent = Indent + temp.Length + DecInd
+                            NextStart = NextStart + temp.Length + DecInd
 
                         Else
                             Dim temp As String = "  " & tEng(ii)
-                            tPo(ii) = Indent
+                            tPo(ii) = NextStart
                             tFT(ii) = "3"
                             txtDesc2.Text = txtDesc2.Text & temp & NewLineChar
                             tLen(ii) = temp.Length
-                            Indent = Indent + temp.Length + DecInd
+                            NextStart = NextStart + temp.Length + DecInd
                         End If
                     End If
                 End If
@@ -676,7 +676,7 @@ btnQueryClick_Re:
         Dim sSql As String = ""
         ' This search matches each word against memo but displays name. The words are combined
         ' with AND, as in keyQuery2.
-        Dim sWord As String = CountWords(CountWords(txtQuery3.Text.ToString.Trim))
+        Dim sWord As String = CollapseSpaces(CollapseSpaces(txtQuery3.Text.ToString.Trim))
         Dim I, II As Integer
 
         words = sWord.Split(" ")
