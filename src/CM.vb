@@ -125,7 +125,7 @@ Public Class SorterClass
         If aWith <> bWith Then
             Return If(aWith, -1, 1)
         ElseIf (DirectCast(a, TreeNode).Level > 0) AndAlso (DirectCast(a, TreeNode).Parent.Text.ToUpper = "WITH WEIGHT OF") Then
-            Return [String].Compare(New String(DirectCast(a, TreeNode).ImageKey.ToCharArray()), New String(DirectCast(b, TreeNode).ImageKey.ToCharArray()))
+            Return [String].Compare(DirectCast(a, TreeNode).ImageKey, DirectCast(b, TreeNode).ImageKey)
         Else
             Return sComparison
 

@@ -6,7 +6,7 @@ Module PublicModule
     ''' <summary>
     ''' The database file is expected in the executable's own folder.
     ''' </summary>
-    Public cntxt As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Application.StartupPath.ToString & "\ICD10_CM.mdb;User Id=admin;Password=;"
+    Public cntxt As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Application.StartupPath & "\ICD10_CM.mdb;User Id=admin;Password=;"
     Public tagFont As New Font("Consolas", 12, FontStyle.Regular)
     Public boldFont As New Font("Consolas", 14, FontStyle.Bold)
     ''' <summary>

@@ -38,7 +38,6 @@ Public Class frmContent
     ''' rows.
     ''' </summary>
     Private Sub ShowCode(ByVal CodeSQL As String)
-        Dim strDesc = ""
         ' In descending order a code sorts before its own prefixes, so the selected code comes
         ' first and the parents follow upward, e.g. E1165, E116, E11.
         Dim codeS As String = "select code,engdesc,chtdesc,Includes,Excludes1,Excludes2,Flag,other1,other2,other3,other4,other5,other6,other7,other8,other9,other10,other11,other12,other13,other14,other15,other16,CC_MCC from icd10_desc where " & CodeSQL & " order by Code Desc"
@@ -46,7 +45,6 @@ Public Class frmContent
 
         Dim LineTab As String = vbCrLf & vbCrLf
         Dim NextStart = 0
-        Dim Tail As String = "  "
         ' Mono's RichTextBox keeps each vbCrLf as two characters, so the two CRLFs advance selection
         ' offsets by 4.
         Dim LineTabLen As Integer = LineTab.Length

@@ -506,7 +506,6 @@ Partial Public Class frm_CM
 
         SQLSelect = ""
         myCon = New OleDbConnection(cntxt)
-        myCon = New OleDbConnection(cntxt)
         myCom = New OleDbCommand
         myCom.Connection = myCon
         ComboBox1.Items.Clear()
@@ -603,7 +602,6 @@ Partial Public Class frm_CM
         Dim myDR As OleDbDataReader
 
         SQLSelect = ""
-        myCon = New OleDbConnection(cntxt)
         myCon = New OleDbConnection(cntxt)
         myCom = New OleDbCommand
         myCom.Connection = myCon
@@ -789,7 +787,6 @@ Partial Public Class frm_CM
         Dim myDR As OleDbDataReader
 
         SQLSelect = ""
-        myCon = New OleDbConnection(cntxt)
         myCon = New OleDbConnection(cntxt)
         myCom = New OleDbCommand
         myCom.Connection = myCon

@@ -14,7 +14,6 @@ Partial Public Class frm_CM
     ''' </summary>
     Private Sub AddNodes1(ByVal nIndex As String, ByVal serial As String, ByVal name As String, _
                                                                 ByVal icdcode As String, ByVal parentid As String)
-        Dim cnt As New OleDbConnection(cntxt), cmd As New OleDbCommand
         ' Lets pending window messages run between the recursive database calls, so other event
         ' handlers can run before this call returns.
         Application.DoEvents()
@@ -23,7 +22,7 @@ Partial Public Class frm_CM
         ' Fetches the parent row. Its column order (first letter, serial, name, icdcode, parentid)
         ' matches this method's parameters for the recursive calls.
         Dim strSQL As String = _
-           "select distinct  left(name,1),serial,name,icdcode,parentid from ICD10_idx where [serial] =" & Replace(parentid.ToString(), "'", "''") & " order by left(name,1), name"
+           "select distinct  left(name,1),serial,name,icdcode,parentid from ICD10_idx where [serial] =" & Replace(parentid, "'", "''") & " order by left(name,1), name"
         Dim tnode As TreeNode()
 
         ' A parentid of 0 marks a top-level entry, which is hung under a root node keyed by its
@@ -33,7 +32,7 @@ Partial Public Class frm_CM
 
             tnode = trvIndex1.Nodes.Find(nIndex, True)
             If tnode.Length = 0 Then
-                Dim tn As TreeNode = trvIndex1.Nodes.Add(nIndex.ToUpper(), nIndex.ToUpper())
+                trvIndex1.Nodes.Add(nIndex.ToUpper(), nIndex.ToUpper())
 
             End If
             ' Find searches the whole branch, so an entry already placed under this letter is not
@@ -138,7 +137,7 @@ Partial Public Class frm_CM
                       "1 " & _
                       "GROUP BY ParentID) v_level  " & _
                       "on ICD10_idx.serial = v_level.ParentID " & _
-                      "where name like '" & Replace(e.Node.Text.ToString(), "'", "''") & "%' and level=0 ORDER BY IIF(mid(NAME ,2,1)= '.', mid(NAME ,1,1)+mid(NAME ,3,len(NAME)),NAME)"
+                      "where name like '" & Replace(e.Node.Text, "'", "''") & "%' and level=0 ORDER BY IIF(mid(NAME ,2,1)= '.', mid(NAME ,1,1)+mid(NAME ,3,len(NAME)),NAME)"
                 Dim dt = CM.GetData(nvl)
                 Dim drwith = dt.Select("name='with'")
                 Dim drwithandicon = dt.Select("name like 'with %'")
@@ -184,8 +183,8 @@ Partial Public Class frm_CM
                 End If
 
                 ' If the expanded node carries a code, its details are shown as well.
-                If e.Node.ImageKey.ToString <> "" Then
-                    Call Index1_result(Replace(e.Node.ImageKey.ToString(), "'", "''"))
+                If e.Node.ImageKey <> "" Then
+                    Call Index1_result(Replace(e.Node.ImageKey, "'", "''"))
                 End If
             Else
                 e.Node.Nodes.Clear()
@@ -201,12 +200,12 @@ Partial Public Class frm_CM
                       "GROUP BY ParentID) v_level  " & _
                       "on ICD10_idx.serial = v_level.ParentID " & _
                       "where ICD10_idx.parentid =" & _
-                      Replace(e.Node.SelectedImageKey.ToString(), "'", "''") & " and level=" & e.Node.Level & " ORDER BY name"
+                      Replace(e.Node.SelectedImageKey, "'", "''") & " and level=" & e.Node.Level & " ORDER BY name"
                 Dim dt = CM.GetData(nvl)
 
                 ' Under a 'WITH WEIGHT OF' entry, in any case, children are ordered by code
                 ' instead of by name. An empty sort keeps the name order from the query.
-                If e.Node.Text.ToString.ToUpper = IncExcWith Then
+                If e.Node.Text.ToUpper = IncExcWith Then
                     strsort = "icdcode"
                 Else
                     strsort = ""
@@ -278,8 +277,8 @@ Partial Public Class frm_CM
                     Next
                 End If
 
-                If e.Node.ImageKey.ToString <> "" Then
-                    Call Index1_result(Replace(e.Node.ImageKey.ToString(), "'", "''"))
+                If e.Node.ImageKey <> "" Then
+                    Call Index1_result(Replace(e.Node.ImageKey, "'", "''"))
                 End If
             End If
         End If

@@ -10,7 +10,7 @@ Partial Public Class frm_CM
         Dim wcode_array() As String
         ' CollapseSpaces leaves single spaces, so Split yields no empty words between them. An
         ' empty box still yields one empty word, giving like '%%', which matches every substance.
-        Dim search_word As String = CollapseSpaces(CollapseSpaces(txtQuery4.Text.ToString.Trim))
+        Dim search_word As String = CollapseSpaces(CollapseSpaces(txtQuery4.Text.Trim))
 
         wcode_array = search_word.Split(New Char() {" "c})
 
@@ -101,7 +101,7 @@ Partial Public Class frm_CM
                 e.Node.Nodes.Clear()
 
                 Dim sql1 As String = "select substance" & _
-                " from ICD10_drug_index where Parentid like '" & Replace(e.Node.Text.ToString, "'", "''") & "%' " & _
+                " from ICD10_drug_index where Parentid like '" & Replace(e.Node.Text, "'", "''") & "%' " & _
                         "order by CInt(SortID)"
 
                 dt = CM.GetData(sql1)
@@ -143,8 +143,6 @@ Partial Public Class frm_CM
                     ' parents, so the description box reads from the most specific entry outward.
                     Dim sqlstr As String = "select engdesc,chtdesc,Includes,Excludes1,Excludes2,Flag,other1,other2,other3,other4,other5,other6,other7,other8,other9,other10,other11,other12,other13,other14,other15,other16,CC_MCC,Code from ICD10_desc  where " & strCode & "  order by Code Desc "
 
-                    Dim dt As DataTable = CM.GetData(sqlstr)
-
                     ChkData_e(Icode, sqlstr)
                 End If
             End If
@@ -159,7 +157,7 @@ Partial Public Class frm_CM
         Dim DescShift2 As String = "  "
         ' QTYShift is sReturn's length (4): Mono's RichTextBox keeps each vbCrLf as two characters.
         ' For example, a header "A00 : Cholera" (13 chars) starts at 0 and the next line starts at 17.
-        Dim QTYShift As Integer = CInt(sReturn.Length)
+        Dim QTYShift As Integer = sReturn.Length
 
         txtCode4.Text = icode
 

@@ -260,7 +260,6 @@ Partial Public Class frm_CM
         Dim Long_Idx, i_Idx As Integer
         Dim Code_Idx As String = ""
         Dim Rs_Idx As DataTable
-        Dim Code_idx_Msg As String = ""
         Dim i2_3 As Integer
 
         Long_Idx = UBound(tmpStrIdx_Split)
@@ -530,7 +529,7 @@ Partial Public Class frm_CM
             Case 1 '搜尋大索引
                 ' Top-level nodes are keyed by one character, so only the first character is
                 ' looked up.
-                NodeIndex = trvIndex4.Nodes.IndexOfKey(txtQuery4Auto.Text.ToString.Substring(0, 1))
+                NodeIndex = trvIndex4.Nodes.IndexOfKey(txtQuery4Auto.Text.Substring(0, 1))
                 If NodeIndex = -1 Then
                     MsgBox("搜尋不到所輸入資料!")
 
@@ -559,7 +558,7 @@ Partial Public Class frm_CM
                 Else
                     ' With no database match, the first character of the input is used as the
                     ' parent key.
-                    NodeIndex = trvIndex4.Nodes.IndexOfKey(txtQuery4Auto.Text.ToString.Substring(0, 1))
+                    NodeIndex = trvIndex4.Nodes.IndexOfKey(txtQuery4Auto.Text.Substring(0, 1))
                 End If
 
                 If NodeIndex = -1 Then
@@ -571,7 +570,7 @@ Partial Public Class frm_CM
                     trvIndex4.SelectedNode = trvIndex4.Nodes(NodeIndex)
 
                     '輸入鋪載劑的中文敘述
-                    NodeIndex_sub = trvIndex4.Nodes(NodeIndex).Nodes.IndexOfKey(txtQuery4Auto.Text.ToString)
+                    NodeIndex_sub = trvIndex4.Nodes(NodeIndex).Nodes.IndexOfKey(txtQuery4Auto.Text)
 
                     ' The child key must equal the whole untrimmed input. A prefix that matched in
                     ' SQL still fails here unless it is itself a key.

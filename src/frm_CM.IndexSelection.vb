@@ -13,7 +13,7 @@ Partial Public Class frm_CM
         Dim reader As System.Data.OleDb.OleDbDataReader = Nothing
         ' Fetches the parent row of the entry being placed. parentid goes in unquoted, so it must
         ' be numeric text.
-        Dim sqlstring As String = "select distinct  left(name,1),serial,name,icdcode,parentid,[Level] from ICD10_eidx where [serial] =" + Replace(parentid.ToString(), "'", "''") + " order by left(name,1), name"
+        Dim sqlstring As String = "select distinct  left(name,1),serial,name,icdcode,parentid,[Level] from ICD10_eidx where [serial] =" + Replace(parentid, "'", "''") + " order by left(name,1), name"
 
         ' Keeps the window responsive while the recursion runs one query per level.
         Application.DoEvents()
@@ -88,12 +88,12 @@ Partial Public Class frm_CM
         cleartxt1()
         If trvIndex1.SelectedNode.Level = 0 Then
             ' ImageKey holds the node's code. A node without one only clears the text fields.
-            If trvIndex1.SelectedNode.ImageKey.ToString <> "" Then
-                Index1_result(Replace(trvIndex1.SelectedNode.ImageKey.ToString, "'", "''").Replace("-", ""))
+            If trvIndex1.SelectedNode.ImageKey <> "" Then
+                Index1_result(Replace(trvIndex1.SelectedNode.ImageKey, "'", "''").Replace("-", ""))
             End If
         Else
-            If trvIndex1.SelectedNode.ImageKey.ToString <> "" Then
-                Index1_result(Replace(trvIndex1.SelectedNode.ImageKey.ToString, "'", "''").Replace("-", ""))
+            If trvIndex1.SelectedNode.ImageKey <> "" Then
+                Index1_result(Replace(trvIndex1.SelectedNode.ImageKey, "'", "''").Replace("-", ""))
             End If
         End If
     End Sub
@@ -111,7 +111,7 @@ Partial Public Class frm_CM
 
             cursQuery = " SELECT serial, name, icdcode ,v_level.ParentID FROM ICD10_idx left join " & _
                              "(SELECT ParentID FROM ICD10_idx WHERE level = 1 GROUP BY ParentID) v_level " & _
-                             " on ICD10_idx.serial = v_level.ParentID where name like '" + Replace(Me.trvIndex1.SelectedNode.Text.ToString, "'", "''") + "%' and level=0" & _
+                             " on ICD10_idx.serial = v_level.ParentID where name like '" + Replace(Me.trvIndex1.SelectedNode.Text, "'", "''") + "%' and level=0" & _
                              " ORDER BY name"
             CMSel = CM.GetData(cursQuery)
 
@@ -163,8 +163,8 @@ Partial Public Class frm_CM
 
                 Next
             End If
-            If trvIndex1.SelectedNode.ImageKey.ToString <> "" Then
-                Index1_result(Replace(trvIndex1.SelectedNode.ImageKey.ToString, "'", "''"))
+            If trvIndex1.SelectedNode.ImageKey <> "" Then
+                Index1_result(Replace(trvIndex1.SelectedNode.ImageKey, "'", "''"))
             End If
         End If
     End Sub
@@ -180,15 +180,15 @@ Partial Public Class frm_CM
     End Sub
     Private Sub AfterSelect31()
         cleartxt3()
-        If trvIndex3.SelectedNode.ImageKey.ToString <> "" Then
+        If trvIndex3.SelectedNode.ImageKey <> "" Then
             ' This ImageKey value names two codes and goes to its own lookup. UCase makes the
             ' comparison case-insensitive.
-            If UCase(trvIndex3.SelectedNode.ImageKey.ToString) = "T17 AND T18" Then
-                Index3_TwoCode_result(Replace(trvIndex3.SelectedNode.ImageKey.ToString, "'", "''").Replace("-", ""))
+            If UCase(trvIndex3.SelectedNode.ImageKey) = "T17 AND T18" Then
+                Index3_TwoCode_result(Replace(trvIndex3.SelectedNode.ImageKey, "'", "''").Replace("-", ""))
             Else
                 ' Quotes are doubled for the SQL literal, and dashes are removed before the
                 ' lookup.
-                Index3_result(Replace(trvIndex3.SelectedNode.ImageKey.ToString, "'", "''").Replace("-", ""))
+                Index3_result(Replace(trvIndex3.SelectedNode.ImageKey, "'", "''").Replace("-", ""))
             End If
         End If
     End Sub
@@ -207,7 +207,7 @@ Partial Public Class frm_CM
 
             cursQuery = " SELECT serial, name, icdcode ,v_level.ParentID FROM ICD10_eidx left join " & _
                              "(SELECT ParentID FROM ICD10_eidx WHERE level = 1 GROUP BY ParentID) v_level " & _
-                             " on ICD10_eidx.serial = v_level.ParentID where name like '" + Replace(Me.trvIndex3.SelectedNode.Text.ToString, "'", "''") + "%' and level=0" & _
+                             " on ICD10_eidx.serial = v_level.ParentID where name like '" + Replace(Me.trvIndex3.SelectedNode.Text, "'", "''") + "%' and level=0" & _
                              " ORDER BY name"
             CMSel = CM.GetData(cursQuery)
 
@@ -254,8 +254,8 @@ Partial Public Class frm_CM
 
                 Next
             End If
-            If trvIndex3.SelectedNode.ImageKey.ToString <> "" Then
-                Index1_result(Replace(trvIndex3.SelectedNode.ImageKey.ToString, "'", "''"))
+            If trvIndex3.SelectedNode.ImageKey <> "" Then
+                Index1_result(Replace(trvIndex3.SelectedNode.ImageKey, "'", "''"))
             End If
         End If
     End Sub
@@ -273,7 +273,7 @@ Partial Public Class frm_CM
             ' A top-level node's children load only on its first selection, while AfterSelect22
             ' clears and reloads them every time.
             If trvIndex2.SelectedNode.Nodes.Count = 0 Then
-                idxSql = "select name  from ICD10_neo_index where Parentid like '" + Replace(trvIndex2.SelectedNode.Text.ToString, "'", "''") & "%' order by SortID"
+                idxSql = "select name  from ICD10_neo_index where Parentid like '" + Replace(trvIndex2.SelectedNode.Text, "'", "''") & "%' order by SortID"
                 dt = CM.GetData(idxSql)
                 If dt.Rows.Count > 0 Then
                     For i = 0 To dt.Rows.Count - 1
@@ -284,7 +284,7 @@ Partial Public Class frm_CM
         Else
             ' Returns the selected entry and the entries listed under it, matched on the node key,
             ' which holds the entry name. pkey keeps the table order.
-            idxSql2 = "select name as [Neoplasm],Malignant_Primary,Malignant_Secondary,[Malignant_Ca in situ],Benign,Uncertain_Behavior,Unspecified from ICD10_neo where parentname = '" + Replace(trvIndex2.SelectedNode.Name.ToString, "'", "''") + "' or name = '" + Replace(trvIndex2.SelectedNode.Name.ToString, "'", "''") + "' order by pkey"
+            idxSql2 = "select name as [Neoplasm],Malignant_Primary,Malignant_Secondary,[Malignant_Ca in situ],Benign,Uncertain_Behavior,Unspecified from ICD10_neo where parentname = '" + Replace(trvIndex2.SelectedNode.Name, "'", "''") + "' or name = '" + Replace(trvIndex2.SelectedNode.Name, "'", "''") + "' order by pkey"
             filtered = CM.GetData(idxSql2)
             ' dgvCM2First is true only while the grid is rebound and its columns are set.
             dgvCM2First = True
@@ -326,7 +326,7 @@ Partial Public Class frm_CM
         cleartxt2()
         If trvIndex2.SelectedNode.Level = 0 Then
             trvIndex2.SelectedNode.Nodes.Clear()
-            idxSql = "select name  from ICD10_neo_index where Parentid like '" + Replace(trvIndex2.SelectedNode.Text.ToString, "'", "''") & "%' order by SortID"
+            idxSql = "select name  from ICD10_neo_index where Parentid like '" + Replace(trvIndex2.SelectedNode.Text, "'", "''") & "%' order by SortID"
             dt = CM.GetData(idxSql)
             If dt.Rows.Count > 0 Then
                 For i = 0 To dt.Rows.Count - 1
@@ -350,7 +350,7 @@ Partial Public Class frm_CM
         If trvIndex4.SelectedNode.Level = 0 Then
             If trvIndex4.SelectedNode.Nodes.Count = 0 Then
                 ' Children are the substances whose name starts with the node text.
-                idxSql = "select substance from ICD10_drug_index where substance like '" + Replace(trvIndex4.SelectedNode.Text.ToString, "'", "''") & "%'"
+                idxSql = "select substance from ICD10_drug_index where substance like '" + Replace(trvIndex4.SelectedNode.Text, "'", "''") & "%'"
                 dt = CM.GetData(idxSql)
                 If dt.Rows.Count > 0 Then
                     For i = 0 To dt.Rows.Count - 1
@@ -361,7 +361,7 @@ Partial Public Class frm_CM
         Else
             ' Returns the selected substance and the rows listed under it, matched on the node
             ' key. pkey keeps the table order.
-            idxSql2 = "select Substance,unintentional,[self-harm],Assault,Undetermined,effect,Underdosing from ICD10_drug where parentname = '" + Replace(trvIndex4.SelectedNode.Name.ToString, "'", "''") + "' or substance = '" + Replace(trvIndex4.SelectedNode.Name.ToString, "'", "''") + "' order by pkey"
+            idxSql2 = "select Substance,unintentional,[self-harm],Assault,Undetermined,effect,Underdosing from ICD10_drug where parentname = '" + Replace(trvIndex4.SelectedNode.Name, "'", "''") + "' or substance = '" + Replace(trvIndex4.SelectedNode.Name, "'", "''") + "' order by pkey"
             filtered = CM.GetData(idxSql2)
             ' dgvCM4First is true only while the grid is rebound and its columns are set. An empty
             ' result leaves the previous table shown.
@@ -402,7 +402,7 @@ Partial Public Class frm_CM
             trvIndex4.SelectedNode.Nodes.Clear()
             ' Reloads the children on every call, matching Parentid against the node text and
             ' keeping SortID order.
-            idxSql = "select substance from ICD10_drug_index where Parentid like '" + Replace(trvIndex4.SelectedNode.Text.ToString, "'", "''") & "%' order by SortID"
+            idxSql = "select substance from ICD10_drug_index where Parentid like '" + Replace(trvIndex4.SelectedNode.Text, "'", "''") & "%' order by SortID"
             dt = CM.GetData(idxSql)
             If dt.Rows.Count > 0 Then
                 For i = 0 To dt.Rows.Count - 1
@@ -436,7 +436,7 @@ Partial Public Class frm_CM
                 ' level 0 rows whose name starts with the node text.
                 cursQuery = " SELECT serial, name, icdcode ,v_level.ParentID FROM ICD10_eidx left join " & _
                                  "(SELECT ParentID FROM ICD10_eidx WHERE level = 1 GROUP BY ParentID) v_level " & _
-                                 " on ICD10_eidx.serial = v_level.ParentID where name like '" + Replace(e.Node.Text.ToString, "'", "''") + "%' and level=0" & _
+                                 " on ICD10_eidx.serial = v_level.ParentID where name like '" + Replace(e.Node.Text, "'", "''") + "%' and level=0" & _
                                  " ORDER BY name"
                 CMSel = CM.GetData(cursQuery)
 
@@ -487,8 +487,8 @@ Partial Public Class frm_CM
                     Next
                 End If
 
-                If e.Node.ImageKey.ToString <> "" Then
-                    Index1_result(Replace(e.Node.ImageKey.ToString, "'", "''"))
+                If e.Node.ImageKey <> "" Then
+                    Index1_result(Replace(e.Node.ImageKey, "'", "''"))
                 End If
             Else
                 e.Node.Nodes.Clear()
@@ -500,7 +500,7 @@ Partial Public Class frm_CM
                 ' that appear as parentid among level 3 rows.
                 cursQuery = " SELECT serial, name, icdcode ,v_level.ParentID FROM ICD10_eidx left join " & _
                                "(SELECT ParentID FROM ICD10_eidx WHERE level = " & e.Node.Level + 1 & " GROUP BY ParentID) v_level " & _
-                               " on ICD10_eidx.serial = v_level.ParentID where ICD10_eidx.parentid =" + Replace(e.Node.SelectedImageKey.ToString, "'", "''") & " and level=" & e.Node.Level & _
+                               " on ICD10_eidx.serial = v_level.ParentID where ICD10_eidx.parentid =" + Replace(e.Node.SelectedImageKey, "'", "''") & " and level=" & e.Node.Level & _
                                " ORDER BY name"
                 CMSel = CM.GetData(cursQuery)
 
@@ -548,8 +548,8 @@ Partial Public Class frm_CM
                     Next
                 End If
 
-                If e.Node.ImageKey.ToString <> "" Then
-                    Index3_result(Replace(e.Node.ImageKey.ToString, "'", "''"))
+                If e.Node.ImageKey <> "" Then
+                    Index3_result(Replace(e.Node.ImageKey, "'", "''"))
                 End If
 
             End If
@@ -563,10 +563,8 @@ Partial Public Class frm_CM
     Private Sub Index3_result(ByVal icdcode As String)
         Dim txtSql As String
 
-        Dim chklen As String
         Dim cdsql As String
         Dim l As Integer
-        chklen = ""
 
         ' Matches the exact code, plus each shorter prefix down to three characters whose row has
         ' flag false. For example, "A0101" also matches "A010" and "A01", while a code of three

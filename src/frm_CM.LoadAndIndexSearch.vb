@@ -38,7 +38,7 @@ Partial Public Class frm_CM
 
     ' Every suggestion list below reads this database, so the form stops here before any query
     ' runs.
-    If Not System.IO.File.Exists(Application.StartupPath.ToString + "\ICD10_CM.mdb") Then
+    If Not System.IO.File.Exists(Application.StartupPath + "\ICD10_CM.mdb") Then
       MsgBox("找不到 ICD10_CM.mdb 資料庫")
       ' Under Mono the finalizer of this undisposed form runs during End and crashes on the closed
       ' display connection.
@@ -320,7 +320,7 @@ Partial Public Class frm_CM
         txtQuery1Auto.Focus()
       Case Is = 1 '1個字先定位第一層節點
         ' One character only picks and expands the top-level letter node.
-        NodeIndex = trvIndex1.Nodes.IndexOfKey(txtQuery1Auto.Text.ToString.Substring(0, 1))
+        NodeIndex = trvIndex1.Nodes.IndexOfKey(txtQuery1Auto.Text.Substring(0, 1))
 
         If NodeIndex = -1 Then
           MsgBox("搜尋不到所輸入資料!")
@@ -336,7 +336,7 @@ Partial Public Class frm_CM
         ' into its serial.
         Dim SerialNumber As String = getSerial(1, txtQuery1Auto.Text)
 
-        NodeIndex = trvIndex1.Nodes.IndexOfKey(txtQuery1Auto.Text.ToString.Substring(0, 1))
+        NodeIndex = trvIndex1.Nodes.IndexOfKey(txtQuery1Auto.Text.Substring(0, 1))
         If NodeIndex = -1 Then
           MsgBox("搜尋不到所輸入資料!")
           AutoFlag1 = False
@@ -368,7 +368,7 @@ Partial Public Class frm_CM
       Case Is = 0
         txtQuery3Auto.Focus()
       Case Is = 1 '1個字先定位第一層節點
-        NodeIndex = trvIndex3.Nodes.IndexOfKey(txtQuery3Auto.Text.ToString.Substring(0, 1))
+        NodeIndex = trvIndex3.Nodes.IndexOfKey(txtQuery3Auto.Text.Substring(0, 1))
 
         If NodeIndex = -1 Then
           MsgBox("搜尋不到所輸入資料!")
@@ -380,9 +380,9 @@ Partial Public Class frm_CM
         trvIndex3.Focus()
       Case Else
         Dim NodeIndex1 As Integer
-        Dim SerialNumber As String = getSerial(2, txtQuery3Auto.Text.ToString)
+        Dim SerialNumber As String = getSerial(2, txtQuery3Auto.Text)
 
-        NodeIndex = trvIndex3.Nodes.IndexOfKey(txtQuery3Auto.Text.ToString.Substring(0, 1))
+        NodeIndex = trvIndex3.Nodes.IndexOfKey(txtQuery3Auto.Text.Substring(0, 1))
         If NodeIndex = -1 Then
           MsgBox("搜尋不到所輸入資料!")
           AutoFlag3 = False
@@ -409,7 +409,7 @@ Partial Public Class frm_CM
     trvIndex1.Nodes.Clear()
 
     Dim memoString As String = ""
-    Dim str() As String = CollapseSpaces(CollapseSpaces(txtQuery1.Text.ToString.Trim)).Split(CChar(" "))
+    Dim str() As String = CollapseSpaces(CollapseSpaces(txtQuery1.Text.Trim)).Split(CChar(" "))
 
     ' For the words "acute" and "renal" this builds "( [memo] like '%acute%' and  [memo] like
     ' '%renal%') ". A single word gets its closing bracket at once and the loop stops.

@@ -26,7 +26,6 @@ Partial Public Class frm_CM
 
         If RadioButton1.Checked Then
             TreeViewinit(trvIndex1)
-            Dim i As Integer = 0
             For ii As Integer = Asc("A") To Asc("Z")
                 ' Each letter node gets an empty placeholder child, so it shows an expand button
                 ' before any real children are loaded.
@@ -94,9 +93,7 @@ Partial Public Class frm_CM
         ' this search is affected.
         AutoFlag2 = True
         trvIndex2.CollapseAll()
-        Dim sRoot_id As String
         Dim sIndex As Integer
-        Dim sNow_id As String
         Dim I As Integer
         Dim dt As DataTable
         Dim sSql As String
@@ -109,7 +106,7 @@ Partial Public Class frm_CM
             Case 1
 
                 ' A single character is taken directly as a root letter key.
-                sIndex = trvIndex2.Nodes.IndexOfKey(txtQuery2Auto.Text.ToString.Substring(0, 1))
+                sIndex = trvIndex2.Nodes.IndexOfKey(txtQuery2Auto.Text.Substring(0, 1))
                 If sIndex = -1 Then
                     MsgBox("搜尋不到所輸入資料!")
                     AutoFlag2 = False
@@ -135,7 +132,7 @@ atRe:
                 Else
                     ' With no index entry matching the prefix, the search falls back to the root
                     ' for the first typed character.
-                    sIndex = trvIndex2.Nodes.IndexOfKey(txtQuery2Auto.Text.ToString.Substring(0, 1))
+                    sIndex = trvIndex2.Nodes.IndexOfKey(txtQuery2Auto.Text.Substring(0, 1))
                 End If
 
                 If sIndex = -1 Then
@@ -147,7 +144,7 @@ atRe:
                 trvIndex2.SelectedNode = trvIndex2.Nodes(sIndex)
                 ' Child nodes are keyed by their full name, so this lookup finds a child only when
                 ' the typed text equals an entry's name.
-                I = trvIndex2.Nodes(sIndex).Nodes.IndexOfKey(txtQuery2Auto.Text.ToString)
+                I = trvIndex2.Nodes(sIndex).Nodes.IndexOfKey(txtQuery2Auto.Text)
                 If I = -1 Then
                     MsgBox("搜尋不到所輸入資料!")
                     AutoFlag2 = False
@@ -171,7 +168,7 @@ btnQueryClick_Re:
         ' Each typed word must appear somewhere in the name. For example, "acute renal" becomes (
         ' [name] like '%acute%' and [name] like '%renal%') . Single quotes are doubled so they
         ' stay inside the SQL literal.
-        Dim sWord As String = CollapseSpaces(CollapseSpaces(txtQuery2.Text.ToString.Trim))
+        Dim sWord As String = CollapseSpaces(CollapseSpaces(txtQuery2.Text.Trim))
         Dim I, K, J As Integer
         words = sWord.Split(" ")
         For I = 0 To UBound(words)
@@ -276,7 +273,7 @@ btnQueryClick_Re:
 
                 Dim sSql As String
                 ' Prefix match on Parentid, using the root node's text.
-                sSql = "select name  from ICD10_neo_index where Parentid like '" & Replace(e.Node.Text.ToString, "'", "''") & "%' order by SortID"
+                sSql = "select name  from ICD10_neo_index where Parentid like '" & Replace(e.Node.Text, "'", "''") & "%' order by SortID"
                 dt = CM.GetData(sSql)
                 If dt.Rows.Count > 0 Then
 
@@ -332,7 +329,6 @@ btnQueryClick_Re:
         txtCode2.Text = icode
         Dim NewLineChar As String = vbCrLf & vbCrLf
         Dim NextStart As Integer = 0
-        Dim sIndent As String = "  "
         ' vbCrLf & vbCrLf is 4 characters, and Mono's RichTextBox keeps each vbCrLf as two characters,
         ' so each paragraph break takes up 4 positions in the control's text.
         Dim DecInd As Integer = NewLineChar.Length
@@ -352,7 +348,6 @@ btnQueryClick_Re:
             Dim tLen(17 * dtCount - 1) As String
             Dim I As Integer
             Dim Inputdata As Boolean
-            Dim tbuf As Integer
             Dim ii As Integer
             For I = 0 To dtCount - 1
                 Inputdata = False
@@ -581,7 +576,6 @@ btnQueryClick_Re:
         Dim icount As Integer = UBound(Code, 1)
         Dim tempT As String
         Dim dt As DataTable
-        Dim tempw As String
         Dim tL As Integer
         Dim I As Integer
         Dim sSql As String = "select code,flag from ICD10_desc where "
@@ -676,7 +670,7 @@ btnQueryClick_Re:
         Dim sSql As String = ""
         ' This search matches each word against memo but displays name. The words are combined
         ' with AND, as in keyQuery2.
-        Dim sWord As String = CollapseSpaces(CollapseSpaces(txtQuery3.Text.ToString.Trim))
+        Dim sWord As String = CollapseSpaces(CollapseSpaces(txtQuery3.Text.Trim))
         Dim I, II As Integer
 
         words = sWord.Split(" ")

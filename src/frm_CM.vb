@@ -186,7 +186,6 @@ Partial Public Class frm_CM
     ''' All four flags start as False until set elsewhere.
     ''' </summary>
     Private dgvCM2First, dgvCM2FirstSelect, dgvCM4First, dgvCM4FirstSelect As Boolean
-    Private TreeCount As Integer = 0
     ''' <summary>
     ''' This starts as an empty array, not Nothing. Reading Length or looping over it before
     ''' anything is assigned yields zero items instead of throwing.
