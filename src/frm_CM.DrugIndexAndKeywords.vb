@@ -500,8 +500,7 @@ Partial Public Class frm_CM
 
     End Sub
     Private Sub txtQuery1Auto_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtQuery1Auto.KeyUp
-        ' The string "13" converts to the key code 13, Enter, so the search runs on Enter.
-        If e.KeyCode = "13" Then
+        If e.KeyCode = Keys.Enter Then
             If RadioButton1.Checked = True Then
                 autoQuery1()
             Else
@@ -510,7 +509,7 @@ Partial Public Class frm_CM
         End If
     End Sub
     Private Sub txtQuery2Auto_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtQuery2Auto.KeyUp
-        If e.KeyCode = "13" Then
+        If e.KeyCode = Keys.Enter Then
             If RadioButton3.Checked = True Then
                 autoQuery2()
             Else
@@ -519,7 +518,7 @@ Partial Public Class frm_CM
         End If
     End Sub
     Private Sub txtQuery3Auto_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtQuery3Auto.KeyUp
-        If e.KeyCode = "13" Then
+        If e.KeyCode = Keys.Enter Then
             If RadioButton5.Checked = True Then
                 autoQuery3()
             Else
@@ -528,7 +527,7 @@ Partial Public Class frm_CM
         End If
     End Sub
     Private Sub txtQuery4Auto_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtQuery4Auto.KeyUp
-        If e.KeyCode = "13" Then
+        If e.KeyCode = Keys.Enter Then
             If RadioButton7.Checked = True Then
                 autoQuery4()
             Else
@@ -629,12 +628,12 @@ Partial Public Class frm_CM
 
     End Function
     Private Sub txtKeyword_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtKeyword.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = vbCr Then
             btnKeyword_Click(Nothing, Nothing)
         End If
     End Sub
     Private Sub txtKeyword2_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtKeyword2.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = vbCr Then
             btnKeyword2_Click(Nothing, Nothing)
         End If
     End Sub

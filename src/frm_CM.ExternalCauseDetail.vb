@@ -483,7 +483,7 @@ Partial Public Class frm_CM
     End Sub
 
     Private Sub txtQuery4_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtQuery4.KeyPress
-        If e.KeyChar = Chr(13) Then      'chr(13)是Enter鍵的keychar
+        If e.KeyChar = vbCr Then      'vbCr是Enter鍵的keychar
             ' Nothing is passed for sender and e; btnQuery4_Click reads neither.
             Call btnQuery4_Click(Nothing, Nothing)
         End If

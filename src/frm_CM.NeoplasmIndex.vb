@@ -54,9 +54,9 @@ Partial Public Class frm_CM
 
     Private Sub txtQuery2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtQuery2.KeyPress
 
-        ' Enter (character 13) runs the same search as the button. The click handler does not read
+        ' Enter runs the same search as the button. The click handler does not read
         ' sender or e, so Nothing is safe to pass.
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = vbCr Then
             btnQuery2_Click(Nothing, Nothing)
         End If
 
@@ -652,7 +652,7 @@ btnQueryClick_Re:
 
     Private Sub txtQuery3_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtQuery3.KeyPress
 
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = vbCr Then
             btnQuery3_Click(Nothing, Nothing)
         End If
 
