@@ -158,7 +158,7 @@ Partial Public Class frm_CM
   ''' Returns the serial of the first level-0 row whose name matches text, or an empty string when
   ''' none matches. Table 1 reads ICD10_idx and table 2 reads ICD10_eidx.
   ''' </summary>
-  Private Function getSerial(ByVal table As String, ByVal text As String) As String
+  Private Function getSerial(ByVal table As Integer, ByVal text As String) As String
     Dim result As String = ""
     Dim sqlstr As String = ""
     Dim cn As OleDbConnection = New OleDbConnection(cntxt)
